@@ -1161,13 +1161,13 @@ CORRUPTPORT:
     ''' Sends string of commands to radio
     ''' </summary>
 
-    Public Sub SendCommandToRadio(ByRef cmdstr As String, ByRef NumEcho As Short, ByRef Echo As String, Optional ByVal waittime As Integer = 5000)
+    Public Function SendCommandToRadio(ByRef cmdstr As String, ByRef NumEcho As Short, ByRef Echo As String, Optional ByVal waittime As Integer = 5000) As Boolean
         ' waittime is milliseconds here, so 5000 allows 5 seconds per character. When not
         ' connected nothing is sent and Echo is untouched.
-        If connected = False Then Exit Sub
+        If connected = False Then Exit Function
         SendChar(cmdstr, NumEcho, waittime, Echo)
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Returns a binary string from a decimal value

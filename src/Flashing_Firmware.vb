@@ -51,25 +51,25 @@ Module Flashing_Firmware
                 datapair = Mid(strLine, 3, 2)
                 ' The S2 count covers a 3-byte address and the checksum, so data bytes = count -
                 ' 4. Example: count &H14 gives 16 data bytes.
-                lbounds = hex2num(datapair) - 4  'remove two address bytes and checksum
+                lbounds = hex2numDbl(datapair) - 4  'remove two address bytes and checksum
                 datapair = UCase(Mid(strLine, 5, 6))
-                PflashAddress = hex2num(datapair)
+                PflashAddress = hex2numDbl(datapair)
                 If PflashAddress = &H1FFFC Then PflashAddress = &H1FFFC
                 ' The count, address, data and checksum bytes must sum to &HFF modulo 256, and
                 ' adding 1 turns that into 0. Example: if all bytes before the checksum sum to
                 ' &H13C, the checksum is &HC3, the total is &H1FF, and plus 1 masked gives 0.
-                lchkSum = hex2num(Mid(strLine, 3, 2)) + hex2num(Mid(strLine, 5, 2)) + hex2num(Mid(strLine, 7, 2)) + hex2num(Mid(strLine, 9, 2))
+                lchkSum = hex2numDbl(Mid(strLine, 3, 2)) + hex2numDbl(Mid(strLine, 5, 2)) + hex2numDbl(Mid(strLine, 7, 2)) + hex2numDbl(Mid(strLine, 9, 2))
                 lbyte = 0
                 For i = 0 To (lbounds - 1)
                     datapair = Mid(strLine, 11 + lbyte, 2)
-                    tempAddressL = hex2num(datapair)
+                    tempAddressL = hex2numDbl(datapair)
                     lchkSum = lchkSum + tempAddressL
                     ' An address outside the image aborts the whole load, so nothing is flashed.
                     If PflashAddress < 0 Or PflashAddress > UBound(Srec_image) Then
                         MsgBox("Address out of range at line =" & Str(lrecordnumber) & ". Address =0x" & Hex(PflashAddress))
                         GoTo ErrHandler
                     End If
-                    Srec_image(PflashAddress) = CByte(hex2num(UCase(Mid(strLine, 11 + lbyte, 2))))
+                    Srec_image(PflashAddress) = CByte(hex2numDbl(UCase(Mid(strLine, 11 + lbyte, 2))))
                     ' LastRecord is the highest byte address written, not a record count. Later
                     ' steps use it as the inclusive end of the image.
                     If PflashAddress > LastRecord Then LastRecord = PflashAddress
@@ -77,7 +77,7 @@ Module Flashing_Firmware
                     lbyte = lbyte + 2
                 Next
                 datapair = Mid(strLine, 11 + lbyte, 2)
-                tempAddressL = hex2num(datapair)
+                tempAddressL = hex2numDbl(datapair)
                 lchkSum = (lchkSum + tempAddressL + 1) And &HFF
                 If lchkSum <> 0 Then
                     MsgBox("Failed Checksum at line =" & Str(lrecordnumber) & ". Address =0x" & Hex(lrecord))
@@ -86,32 +86,32 @@ Module Flashing_Firmware
             ElseIf Mid(strLine, 1, 2) = "S3" Then
                 datapair = Mid(strLine, 3, 2)
                 ' S3 has a 4-byte address, so data bytes = count - 5.
-                lbounds = hex2num(datapair) - 5 'remove two address bytes and checksum
+                lbounds = hex2numDbl(datapair) - 5 'remove two address bytes and checksum
                 datapair = UCase(Mid(strLine, 5, 8))
-                PflashAddress = hex2num(datapair)
+                PflashAddress = hex2numDbl(datapair)
                 ' These records are dropped before the checksum test, so a bad checksum there is
                 ' not reported.
                 If PflashAddress > &H1FF00000 Then 'Silently discard from Mem-Manager etc
                     GoTo skip_address
                 End If
-                lchkSum = hex2num(Mid(strLine, 3, 2)) + hex2num(Mid(strLine, 5, 2)) + hex2num(Mid(strLine, 7, 2)) + hex2num(Mid(strLine, 9, 2)) + hex2num(Mid(strLine, 11, 2))
+                lchkSum = hex2numDbl(Mid(strLine, 3, 2)) + hex2numDbl(Mid(strLine, 5, 2)) + hex2numDbl(Mid(strLine, 7, 2)) + hex2numDbl(Mid(strLine, 9, 2)) + hex2numDbl(Mid(strLine, 11, 2))
                 lrecord = PflashAddress
                 lbyte = 0
                 For i = 0 To (lbounds - 1)
                     datapair = Mid(strLine, 13 + lbyte, 2)
-                    tempAddressL = hex2num(datapair)
+                    tempAddressL = hex2numDbl(datapair)
                     lchkSum = lchkSum + tempAddressL
                     If PflashAddress < 0 Or PflashAddress > UBound(Srec_image) Then
                         MsgBox("Address out of range at line =" & Str(lrecordnumber) & ". Address =0x" & Hex(PflashAddress))
                         GoTo ErrHandler
                     End If
-                    Srec_image(PflashAddress) = CByte(hex2num(UCase(Mid(strLine, 13 + lbyte, 2))))
+                    Srec_image(PflashAddress) = CByte(hex2numDbl(UCase(Mid(strLine, 13 + lbyte, 2))))
                     If PflashAddress > LastRecord Then LastRecord = PflashAddress
                     PflashAddress = PflashAddress + 1
                     lbyte = lbyte + 2
                 Next
                 datapair = Mid(strLine, 13 + lbyte, 2)
-                tempAddressL = hex2num(datapair)
+                tempAddressL = hex2numDbl(datapair)
 
                 lchkSum = (lchkSum + tempAddressL + 1) And &HFF
                 If lchkSum <> 0 Then

@@ -91,7 +91,7 @@ Partial Friend Class frmMain
                         ' The reply to the frequency command holds this channel's stored balance
                         ' as two hex characters starting at position 25; Mod 256 keeps the low
                         ' byte for the slider and the text box.
-                        RadioData.FreqInfo.Ch0Bal = hex2num(Mid(Echo, 25, 2))
+                        RadioData.FreqInfo.Ch0Bal = hex2numDbl(Mid(Echo, 25, 2))
                         rtbMODBAL.Text = (RadioData.FreqInfo.Ch0Bal Mod 256).ToString
                         rtbMODBAL.SelectionAlignment = HorizontalAlignment.Center
                         ' Only U- Section of rtbMODBAL is used in this screen !!!)
@@ -100,7 +100,7 @@ Partial Friend Class frmMain
                         Sleep(50)
                         If Comm.SendCommandToRadio(("*22" & temp), 28, Echo, 5000) Then
                         End If
-                        RadioData.FreqInfo.Ch0Dev = hex2num(Mid(Echo, 25, 2))
+                        RadioData.FreqInfo.Ch0Dev = hex2numDbl(Mid(Echo, 25, 2))
                         rtbDev.Text = (RadioData.FreqInfo.Ch0Dev Mod 256).ToString
                         rtbDev.SelectionAlignment = HorizontalAlignment.Center
                         ' Only U- Section of TXRX_Dev is used in this screen !!!

@@ -206,8 +206,6 @@ Partial Friend Class frmMain
         End Select
         MsgBox(Msg)
     End Sub
-    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hWnd As Integer, ByVal lpszOp As String, ByVal lpszFile As String, ByVal lpszParams As String, ByVal lpszDir As String, ByVal FsShowCmd As Integer) As Integer
-    Private Declare Function GetDesktopWindow Lib "user32" () As Integer
 
     Public Function StartDoc(ByRef DocName As String) As Integer
         Dim Scr_hDC As Integer
@@ -224,7 +222,7 @@ Partial Friend Class frmMain
         res = "7"
         Call SendCommandToRadio(res, 7, Echo, 5000)
         FirmType = Mid(Echo, 2, 2)
-        rcv = hex2num(FirmType)
+        rcv = hex2numDbl(FirmType)
         ' Example: rcv 146 And &H7F gives 18 (&H12), Hex gives "12" and Val reads it as decimal
         ' 12, so the hex digits become RType's decimal value.
         RType = Val(Hex(rcv And &H7F))

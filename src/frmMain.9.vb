@@ -26,13 +26,13 @@ Partial Friend Class frmMain
                 ' If no offset radio button is checked, nothing is stored in FreqInfo, yet the
                 ' scrollbar still moves and the command is still sent.
                 If rbczero1.Checked Then
-                    FreqInfo.TxTrim = Val(sender.Text)
+                    RadioData.FreqInfo.TxTrim = Val(sender.Text)
                     lblSUM_TXTrim.Text = sender.Text()
                 ElseIf rbCminus1.Checked Then
-                    FreqInfo.TxCminus = Val(sender.Text)
+                    RadioData.FreqInfo.TxCminus = Val(sender.Text)
                     lblSUM_TxCminus.Text = sender.Text()
                 ElseIf rbCplus1.Checked Then
-                    FreqInfo.TxCplus = Val(sender.Text)
+                    RadioData.FreqInfo.TxCplus = Val(sender.Text)
                     lblSUM_TxCplus.Text = sender.Text()
                 End If
                 ' ScrollBar.Value throws ArgumentOutOfRangeException outside Minimum..Maximum, so
@@ -43,13 +43,13 @@ Partial Friend Class frmMain
                 tempStr = "*16" + formattedHexint(Val(sender.Text) + 128, 2)
             Else
                 If rbczero1.Checked Then
-                    FreqInfo.RxTrim = Val(sender.Text)
+                    RadioData.FreqInfo.RxTrim = Val(sender.Text)
                     lblSUM_Rxtrim.Text = sender.Text()
                 ElseIf rbCminus1.Checked Then
-                    FreqInfo.RxCminus = Val(sender.Text)
+                    RadioData.FreqInfo.RxCminus = Val(sender.Text)
                     lblSUM_RxCminus.Text = sender.Text()
                 ElseIf rbCplus1.Checked Then
-                    FreqInfo.RxCplus = Val(sender.Text)
+                    RadioData.FreqInfo.RxCplus = Val(sender.Text)
                     lblSUM_RxCplus.Text = sender.Text()
                 End If
                 hsRXFreq1.Value = Val(sender.Text)
@@ -146,7 +146,7 @@ Partial Friend Class frmMain
                 sender.text() = ""
             Else
                 If Range.CompareMinMax(sender) Then
-                    DMRPrefs.DestID = Val(sender.Text)
+                    RadioData.DMRPrefs.DestID = Val(sender.Text)
                     OldValue = sender.text()
                     returnVal = True
                 Else
@@ -173,7 +173,7 @@ Partial Friend Class frmMain
         If Range.CompareMinMax(sender) Then
             Dim val As Int32 = sender.Text
             sender.Text = val.ToString()
-            DMRPrefs.SUID = val
+            RadioData.DMRPrefs.SUID = val
             OldValue = sender.text()
             returnVal = True
         Else
@@ -198,7 +198,7 @@ Partial Friend Class frmMain
             Dim intVal As Int32 = Val(sender.Text)
             sender.Text = intVal.ToString()
             OldValue = sender.text()
-            DMRPrefs.CallHangTime = intVal
+            RadioData.DMRPrefs.CallHangTime = intVal
             returnVal = True
         Else
             sender.text() = OldValue
