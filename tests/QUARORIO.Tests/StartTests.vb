@@ -1,0 +1,47 @@
+Imports System.IO
+
+''' <summary>Job 1: the main window finds the repeater's USB port; job 13: Help opens the manual.</summary>
+<Collection("UI")>
+Public Class StartTests
+
+    <Fact>
+    Public Sub Start_finds_the_repeater_port_from_the_device_table()
+        Dim table = Environment.GetEnvironmentVariable("QUARORIO_PNP_TABLE")
+        File.WriteAllText(table, "")
+        Ui.Run(Sub()
+                   Dim f = QUARORIO.My.MyProject.Forms.frmMain
+                   f.Show()
+                   Ui.WaitFor(Function() False, 3)
+                   Assert.Equal("Dis-Connected", f.lblComStatus.Text)
+                   File.WriteAllText(table, "USB\VID_0425&PID_041C\5&2F1A&0&1" & vbTab & "USB Serial Device (COM7)" & vbLf)
+                   Assert.True(Ui.WaitFor(Function() f.lblComStatus.Text = "Connected"))
+                   Assert.Equal(7S, USBComPort)
+                   Assert.True(f.mnuRepeater.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Help_opens_the_manual_or_says_it_is_missing()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "quarorio-help")
+        Directory.CreateDirectory(dir)
+        Dim opener = IO.Path.Combine(dir, "opener")
+        File.WriteAllText(opener, "#!/bin/sh" & vbLf & "echo ""$1"" > """ & dir & "/opened""" & vbLf)
+        Process.Start("chmod", "+x " & opener).WaitForExit()
+        Environment.SetEnvironmentVariable("QUARORIO_OPENER", opener)
+        Dim manual = IO.Path.Combine(QUARORIO.My.MyProject.Application.Info.DirectoryPath, "PRINERIO-DMR-PCPS_Programmer.pdf")
+        Ui.Run(Sub()
+                   Ui.Messages.Clear()
+                   QUARORIO.My.MyProject.Forms.frmMain.mnuHelp.PerformClick()
+                   Assert.True(Ui.WaitFor(Function() File.Exists(dir & "/opened"), 5), String.Join("/", Ui.Messages) & manual)
+                   Assert.Equal(manual, File.ReadAllText(dir & "/opened").Trim())
+                   Assert.Empty(Ui.Messages)
+                   File.Move(manual, manual & ".away")
+                   Try
+                       QUARORIO.My.MyProject.Forms.frmMain.mnuHelp.PerformClick()
+                   Finally
+                       File.Move(manual & ".away", manual)
+                   End Try
+                   Assert.Contains("'PRINERIO-DMR-PCPS_Programmer.pdf' File not found", Ui.Messages.Single())
+               End Sub)
+    End Sub
+End Class

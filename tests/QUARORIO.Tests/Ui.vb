@@ -1,0 +1,69 @@
+Imports System.Threading
+Imports System.Windows.Forms
+Imports System.Collections.Concurrent
+
+''' <summary>
+''' Runs test code on one long-lived UI thread, as the program runs on its own: the form's default
+''' instance, its controls and its message loop all belong to that thread. Message boxes that the
+''' program shows are answered from a queue and their texts kept in Messages.
+''' </summary>
+Public Module Ui
+    Private ReadOnly Work As New BlockingCollection(Of Action)
+    Private UiThread As Thread
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Answers As New Queue(Of DialogResult)
+    Private WithEvents Watcher As System.Windows.Forms.Timer
+
+    Public Sub Run(ByVal body As Action)
+        SyncLock Work
+            If UiThread Is Nothing Then
+                UiThread = New Thread(AddressOf Loop1) With {.IsBackground = True}
+                UiThread.SetApartmentState(ApartmentState.STA)
+                UiThread.Start()
+            End If
+        End SyncLock
+        Dim failure As Exception = Nothing
+        Using done As New ManualResetEventSlim
+            Work.Add(Sub()
+                         Try
+                             body()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             done.Set()
+                         End Try
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Private Sub Loop1()
+        Watcher = New System.Windows.Forms.Timer With {.Interval = 200, .Enabled = True}
+        For Each job In Work.GetConsumingEnumerable()
+            job()
+        Next
+    End Sub
+
+    ''' <summary>Pumps the message loop until the condition holds or the time runs out.</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 15) As Boolean
+        Dim until As Date = Date.Now.AddSeconds(seconds)
+        Do Until condition()
+            If Date.Now > until Then Return False
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
+    Private Sub Watcher_Tick(sender As Object, e As EventArgs) Handles Watcher.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+                Dim text = String.Join(" ", f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                    Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) CStr(fi.GetValue(f))))
+                Messages.Add(f.Text & ": " & text)
+                f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            End If
+        Next
+    End Sub
+End Module
