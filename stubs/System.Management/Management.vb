@@ -38,9 +38,14 @@ Namespace System.Management
             Dim table As New List(Of KeyValuePair(Of String, String))
             Dim path As String = Environment.GetEnvironmentVariable("QUARORIO_PNP_TABLE")
             If String.IsNullOrEmpty(path) OrElse Not IO.File.Exists(path) Then Return table
-            Dim lines As String()
+            Dim lines As New List(Of String)
             Try
-                lines = IO.File.ReadAllLines(path)
+                ' Shared for writing, so the stand-in that plugs a device in can change it meanwhile.
+                Using reader As New IO.StreamReader(New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite Or IO.FileShare.Delete))
+                    Do While Not reader.EndOfStream
+                        lines.Add(reader.ReadLine())
+                    Loop
+                End Using
             Catch ex As IO.IOException
                 Return table
             End Try

@@ -6,7 +6,8 @@ Public Class StartTests
 
     <Fact>
     Public Sub Start_finds_the_repeater_port_from_the_device_table()
-        Dim table = Environment.GetEnvironmentVariable("QUARORIO_PNP_TABLE")
+        Dim table = IO.Path.Combine(IO.Path.GetTempPath(), "quarorio-test-pnp.txt")
+        Environment.SetEnvironmentVariable("QUARORIO_PNP_TABLE", table)
         File.WriteAllText(table, "")
         Ui.Run(Sub()
                    Dim f = QUARORIO.My.MyProject.Forms.frmMain
@@ -24,6 +25,7 @@ Public Class StartTests
     Public Sub Help_opens_the_manual_or_says_it_is_missing()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "quarorio-help")
         Directory.CreateDirectory(dir)
+        File.Delete(dir & "/opened")
         Dim opener = IO.Path.Combine(dir, "opener")
         File.WriteAllText(opener, "#!/bin/sh" & vbLf & "echo ""$1"" > """ & dir & "/opened""" & vbLf)
         Process.Start("chmod", "+x " & opener).WaitForExit()
@@ -32,7 +34,7 @@ Public Class StartTests
         Ui.Run(Sub()
                    Ui.Messages.Clear()
                    QUARORIO.My.MyProject.Forms.frmMain.mnuHelp.PerformClick()
-                   Assert.True(Ui.WaitFor(Function() File.Exists(dir & "/opened"), 5), String.Join("/", Ui.Messages) & manual)
+                   Assert.True(Ui.WaitFor(Function() File.Exists(dir & "/opened") AndAlso File.ReadAllText(dir & "/opened").EndsWith(vbLf), 5))
                    Assert.Equal(manual, File.ReadAllText(dir & "/opened").Trim())
                    Assert.Empty(Ui.Messages)
                    File.Move(manual, manual & ".away")
