@@ -25,7 +25,7 @@ Public Class Resizer
     End Sub
 
     Public Sub ResizeAllControls(ByVal container As Control)
-        If OriginalSize.Width = 0 Or OriginalSize.Height = 0 Or True Then Exit Sub
+        If OriginalSize.Width = 0 Or OriginalSize.Height = 0 Then Exit Sub
         Dim form As Control = container
         Do While form.Parent IsNot Nothing
             form = form.Parent
