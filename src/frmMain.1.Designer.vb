@@ -755,7 +755,6 @@ Partial Class frmMain
         'rbIF_Trim
         '
         Me.rbIF_Trim.AccessibleDescription = "IFTrim"
-        Me.rbIF_Trim.Checked = True
         Me.rbIF_Trim.Location = New System.Drawing.Point(20, 20)
         Me.rbIF_Trim.Name = "rbIF_Trim"
         Me.rbIF_Trim.Size = New System.Drawing.Size(230, 19)

@@ -11,7 +11,12 @@ Namespace System.Management
             Query = queryString
         End Sub
 
+        ''' <summary>
+        ''' A WMI query takes tens of milliseconds on Windows; this one takes as long, so a caller
+        ''' that polls in a loop does not spin.
+        ''' </summary>
         Public Function [Get]() As ManagementObjectCollection
+            Threading.Thread.Sleep(50)
             Dim found As New List(Of ManagementObject)
             Dim where As Integer = Query.IndexOf(" Where DeviceID = '", StringComparison.OrdinalIgnoreCase)
             Dim wanted As String = Nothing
