@@ -75,7 +75,7 @@ Module Globals
     Public Connected As Boolean = False
 
 
-    Public AnyFreq As Boolean = True
+    Public AnyFreq As Boolean = False
 
     Public DispDays As Boolean = True
 

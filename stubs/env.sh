@@ -10,6 +10,9 @@ fi
 if [ ! -f "$stubs/bin/System.Management.dll" ] || [ "$stubs/System.Management/Management.vb" -nt "$stubs/bin/System.Management.dll" ]; then
     dotnet build -nologo -v q "$stubs/System.Management" -o "$stubs/bin" >/dev/null
 fi
+if [ ! -f "$stubs/bin/Repeater.exe" ] || [ "$stubs/Repeater/Program.vb" -nt "$stubs/bin/Repeater.exe" ]; then
+    dotnet build -nologo -v q "$stubs/Repeater" -o "$stubs/bin" >/dev/null
+fi
 export LD_PRELOAD="$stubs/bin/libwinapi.so${LD_PRELOAD:+:$LD_PRELOAD}"
 export LD_LIBRARY_PATH="$stubs/bin${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 export MONO_PATH="$stubs/bin${MONO_PATH:+:$MONO_PATH}"

@@ -6,18 +6,12 @@ Public Class StartTests
 
     <Fact>
     Public Sub Start_finds_the_repeater_port_from_the_device_table()
-        Dim table = IO.Path.Combine(IO.Path.GetTempPath(), "quarorio-test-pnp.txt")
-        Environment.SetEnvironmentVariable("QUARORIO_PNP_TABLE", table)
-        File.WriteAllText(table, "")
+        Rig.Plug()
+        Assert.Equal("Dis-Connected", Rig.BeforePlug)
         Ui.Run(Sub()
-                   Dim f = QUARORIO.My.MyProject.Forms.frmMain
-                   f.Show()
-                   Ui.WaitFor(Function() False, 3)
-                   Assert.Equal("Dis-Connected", f.lblComStatus.Text)
-                   File.WriteAllText(table, "USB\VID_0425&PID_041C\5&2F1A&0&1" & vbTab & "USB Serial Device (COM7)" & vbLf)
-                   Assert.True(Ui.WaitFor(Function() f.lblComStatus.Text = "Connected"))
+                   Assert.Equal("Connected", Rig.Form.lblComStatus.Text)
                    Assert.Equal(7S, USBComPort)
-                   Assert.True(f.mnuRepeater.Enabled)
+                   Assert.True(Rig.Form.mnuRepeater.Enabled)
                End Sub)
     End Sub
 

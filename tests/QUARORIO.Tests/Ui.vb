@@ -17,6 +17,7 @@ Public Module Ui
     Public Sub Run(ByVal body As Action)
         SyncLock Work
             If UiThread Is Nothing Then
+                Rig.Prepare()
                 UiThread = New Thread(AddressOf Loop1) With {.IsBackground = True}
                 UiThread.SetApartmentState(ApartmentState.STA)
                 UiThread.Start()
