@@ -612,7 +612,7 @@ Partial Class frmMain
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 25)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
         Me.TableLayoutPanel1.RowCount = 6
-        Me.TableLayoutPanel1.Size = New System.Drawing.Size(612, 240)
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(612, 250)
         Me.TableLayoutPanel1.TabIndex = 1
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 329.0!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 280.0!))
@@ -625,7 +625,7 @@ Partial Class frmMain
         '
         'lblModOnRepeater
         '
-        Me.lblModOnRepeater.Location = New System.Drawing.Point(8, 275)
+        Me.lblModOnRepeater.Location = New System.Drawing.Point(8, 282)
         Me.lblModOnRepeater.Name = "lblModOnRepeater"
         Me.lblModOnRepeater.Size = New System.Drawing.Size(400, 15)
         Me.lblModOnRepeater.TabIndex = 2
@@ -755,6 +755,7 @@ Partial Class frmMain
         'rbIF_Trim
         '
         Me.rbIF_Trim.AccessibleDescription = "IFTrim"
+        Me.rbIF_Trim.Checked = True
         Me.rbIF_Trim.Location = New System.Drawing.Point(20, 20)
         Me.rbIF_Trim.Name = "rbIF_Trim"
         Me.rbIF_Trim.Size = New System.Drawing.Size(230, 19)
