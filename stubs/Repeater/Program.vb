@@ -339,13 +339,13 @@ Module Program
         End If
         Cmd.Append(c)
         Dim reply = CharReply(Cmd.ToString())
-        Send(c & c & If(reply, ""))
-        If reply IsNot Nothing Then
-            Dim done = Cmd.ToString()
+        Dim done = If(reply Is Nothing, Nothing, Cmd.ToString())
+        If done IsNot Nothing Then
             Cmd.Clear()
             Log(done)
-            If done = "*77" Then Reenumerate()
         End If
+        Send(c & c & If(reply, ""))
+        If done = "*77" Then Reenumerate()
     End Sub
 
     ''' <summary>The reply owed right after the echo of a command's last character, or Nothing

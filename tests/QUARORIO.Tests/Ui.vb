@@ -12,6 +12,9 @@ Public Module Ui
     Private UiThread As Thread
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
+    ''' <summary>What to do in the next dialog the program opens, other than a message box.</summary>
+    Public OnDialog As Action(Of Form)
+    Private Busy As Boolean
     Private WithEvents Watcher As System.Windows.Forms.Timer
 
     Public Sub Run(ByVal body As Action)
@@ -23,6 +26,10 @@ Public Module Ui
                 UiThread.Start()
             End If
         End SyncLock
+        If Thread.CurrentThread Is UiThread Then
+            body()
+            Exit Sub
+        End If
         Dim failure As Exception = Nothing
         Using done As New ManualResetEventSlim
             Work.Add(Sub()
@@ -58,7 +65,15 @@ Public Module Ui
     End Function
 
     Private Sub Watcher_Tick(sender As Object, e As EventArgs) Handles Watcher.Tick
+        If Busy Then Exit Sub
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Modal AndAlso f.Visible AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso OnDialog IsNot Nothing Then
+                Dim act = OnDialog
+                OnDialog = Nothing
+                Busy = True
+                act(f)
+                Busy = False
+            End If
             If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
                 Dim text = String.Join(" ", f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
                     Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) CStr(fi.GetValue(f))))
