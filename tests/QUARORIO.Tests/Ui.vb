@@ -64,6 +64,22 @@ Public Module Ui
         Return True
     End Function
 
+    ''' <summary>Answers a file dialog as a user does: types the path into its file name box and
+    ''' presses its button (Open, Save or Cancel).</summary>
+    Public Sub Choose(ByVal dialog As Form, ByVal path As String, Optional ByVal button As String = Nothing)
+        Dim all As New List(Of Control)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             all.Add(c)
+                                             For Each child As Control In c.Controls : walk(child) : Next
+                                         End Sub
+        walk(dialog)
+        If path IsNot Nothing Then
+            all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+        End If
+        Dim names = If(button Is Nothing, {"Open", "Save"}, {button})
+        all.OfType(Of Button).First(Function(b) names.Contains(b.Text.Replace("&", ""))).PerformClick()
+    End Sub
+
     Private Sub Watcher_Tick(sender As Object, e As EventArgs) Handles Watcher.Tick
         If Busy Then Exit Sub
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
