@@ -1,9 +1,10 @@
 /*
  * Stand-in for the Windows DLL entry points that QUARORIO declares (kernel32 Sleep, shell32
- * ShellExecuteA, user32 GetDesktopWindow), and for the modem lines of its USB serial adapter.
+ * ShellExecuteA, user32 GetDesktopWindow), and for the modem lines and transmit queue of its USB
+ * serial adapter.
  * This is the one part of the project not written in VB: Mono looks these entry points up as
  * native symbols. Loaded with LD_PRELOAD (kernel32 resolves in the process itself, and the ioctl
- * wrapper must come first); also found as libshell32.so and libuser32.so.
+ * and tcflush wrappers must come first); also found as libshell32.so and libuser32.so.
  */
 #define _GNU_SOURCE
 #include <dlfcn.h>
@@ -14,6 +15,7 @@
 #include <string.h>
 #include <sys/ioctl.h>
 #include <sys/stat.h>
+#include <sys/sysmacros.h>
 #include <sys/wait.h>
 #include <termios.h>
 #include <time.h>
@@ -86,4 +88,22 @@ int ioctl(int fd, unsigned long request, ...)
         return 0;
     }
     return rc;
+}
+
+/* The adapter sends each byte within microseconds, so by the time the program discards its
+ * output buffer nothing is left to discard. A pseudo-terminal instead keeps written bytes until
+ * the other side reads them; discarding them there would lose bytes already sent. */
+int tcflush(int fd, int queue)
+{
+    static int (*real_tcflush)(int, int);
+    if (real_tcflush == NULL)
+        real_tcflush = (int (*)(int, int))dlsym(RTLD_NEXT, "tcflush");
+    struct stat st;
+    if ((queue == TCOFLUSH || queue == TCIOFLUSH) && fstat(fd, &st) == 0 && S_ISCHR(st.st_mode) &&
+        major(st.st_rdev) >= 136 && major(st.st_rdev) <= 143) {
+        if (queue == TCOFLUSH)
+            return 0;
+        queue = TCIFLUSH;
+    }
+    return real_tcflush(fd, queue);
 }

@@ -1,0 +1,86 @@
+Imports System.IO
+Imports System.Windows.Forms
+
+''' <summary>Page Setup, Print Preview and Print, with the PDF printer (stubs/printer.sh) standing in
+''' for the printer.</summary>
+<Collection("UI")>
+Public Class PrintTests
+
+    Private Shared Function Loaded() As frmMain
+        Rig.Plug(RadioDataTests.Image())
+        Dim f = Rig.Form
+        RepeaterTests.Read(f)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Page_setup_opens_its_dialog()
+        Ui.Run(Sub()
+                   Dim f = Loaded()
+                   Dim shown As String = Nothing
+                   Ui.OnDialog = Sub(d)
+                                     shown = d.Text
+                                     d.DialogResult = DialogResult.Cancel
+                                 End Sub
+                   f.tsmPageSetup.PerformClick()
+                   Assert.Equal("Page Setup", shown)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Preview_shows_the_report_and_refuses_an_uncommitted_form()
+        Ui.Run(Sub()
+                   Dim f = Loaded()
+                   Dim pages As Array = Nothing
+                   Ui.OnDialog = Sub(d)
+                                     Dim preview = CType(d, PrintPreviewDialog).PrintPreviewControl
+                                     Dim field = preview.GetType().GetField("page_infos", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                     preview.Refresh()
+                                     Ui.WaitFor(Function()
+                                                    pages = CType(field.GetValue(preview), Array)
+                                                    Return pages IsNot Nothing AndAlso pages.Length > 0
+                                                End Function, 10)
+                                     d.Close()
+                                 End Sub
+                   f.tsmPrintPreview.PerformClick()
+                   Assert.True(pages.Length >= 1, "no page")
+                   Assert.Contains("RALREDOR REPEATER MODEL: PRINERIO-465DMR", PBox.Text)
+                   Assert.Contains("SN12345678", PBox.Text)
+                   Assert.Contains("ACME 42", PBox.Text)
+
+                   Ui.Messages.Clear()
+                   f.rtbTxFreq.Text = ""
+                   f.tsmPrintPreview.PerformClick()
+                   Assert.Contains("Error saving data from this form...", Ui.Messages.Last())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Print_puts_the_report_on_paper()
+        Dim folder = If(Environment.GetEnvironmentVariable("QUARORIO_PDF_DIR"), "/tmp/quarorio-pdf")
+        Dim before = Directory.GetFiles(folder)
+        Ui.Run(Sub()
+                   Dim f = Loaded()
+                   Rig.Enter(f.rtbCallHangTime, "250")
+                   Ui.OnDialog = Sub(d) d.AcceptButton.PerformClick()
+                   f.tsmPrint.PerformClick()
+                   ' Mono's PrintDocument keeps the StandardPrintController that Print() set, and its
+                   ' preview then prints instead of previewing; Windows does not keep it.
+                   GetType(frmMain).Assembly.GetType("QUARORIO.Print_Renamed").GetField("_PrintDocument1", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing).PrintController = Nothing
+               End Sub)
+        Dim pdf As String = Nothing
+        For tries = 1 To 100
+            pdf = Directory.GetFiles(folder).Except(before).FirstOrDefault()
+            If pdf IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
+        Assert.NotNull(pdf)
+        Threading.Thread.Sleep(1000)
+        Dim text = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Assert.Contains("PRINERIO-465DMR", text)
+        Assert.Contains("SN12345678", text)
+        Assert.Contains("ACME 42", text)
+        Assert.Contains("465.012500", text)
+        Assert.Contains("250 mS", text)
+    End Sub
+End Class
