@@ -35,7 +35,7 @@ Module Flashing_Firmware
         LastRecord = 0
         lbyte = 0
         lrecord = 0
-        DiskLayer.FileName = UCase(File_name)
+        DiskLayer.FileName = File_name
         If DiskLayer.FileName = "" Then GoTo ErrHandler
         sr = My.Computer.FileSystem.OpenTextFileReader(DiskLayer.FileName)
         strLine = sr.ReadLine ' 1st line garbage

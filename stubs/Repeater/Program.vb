@@ -19,6 +19,8 @@
 '   the table line go, WM_DEVICECHANGE (wParam 7) is posted to the program's windows through X,
 '   and some seconds later it comes back in the other mode with a fresh pseudo-terminal.
 ' - Every command received is written, a line each, to the log file (--log).
+' - "unplug" and "plug" on stdin pull the cable out and put it back, each telling the program as
+'   re-enumeration does.
 ' Options: --port N (7), --dir FOLDER (.), --state FOLDER (the --dir folder), --log FILE, --boot,
 ' --record-seconds S (3), --replug-seconds S (3).
 Imports System.Runtime.InteropServices
@@ -117,12 +119,22 @@ Module Program
                                     Do
                                         Dim line = Console.ReadLine()
                                         If line Is Nothing Then Exit Sub
-                                        If line.Trim() = "quit" Then
-                                            SyncLock WriteLock
-                                                Unplug()
-                                            End SyncLock
-                                            Environment.Exit(0)
-                                        End If
+                                        Select Case line.Trim()
+                                            Case "quit"
+                                                SyncLock WriteLock
+                                                    Unplug()
+                                                End SyncLock
+                                                Environment.Exit(0)
+                                            Case "unplug"
+                                                SyncLock WriteLock
+                                                    Unplug()
+                                                End SyncLock
+                                                Log("unplugged")
+                                                PostDeviceChange()
+                                            Case "plug"
+                                                Plug()
+                                                PostDeviceChange()
+                                        End Select
                                     Loop
                                 End Sub) With {.IsBackground = True}
         stdin.Start()
@@ -130,7 +142,7 @@ Module Program
         Plug()
         Dim buf(255) As Byte
         Do
-            Dim n = read(Master, buf, New IntPtr(buf.Length)).ToInt32()
+            Dim n = If(Master < 0, -1, read(Master, buf, New IntPtr(buf.Length)).ToInt32())
             If n <= 0 Then
                 Thread.Sleep(20)
                 Continue Do
@@ -248,9 +260,10 @@ Module Program
         End SyncLock
     End Sub
 
-    ''' <summary>The device goes away and comes back in the other mode.</summary>
+    ''' <summary>The device goes away and comes back in the other mode. It goes once the program has
+    ''' had the reply (its longest wait for one is a second).</summary>
     Sub Reenumerate()
-        Thread.Sleep(200)
+        Thread.Sleep(1500)
         SyncLock WriteLock
             Unplug()
         End SyncLock
@@ -507,21 +520,21 @@ Module Program
         If frame(0) = "3"c AndAlso frame.Length = 15 Then
             Cmd.Clear()
             Dim ok = FrameCrcRight(frame, 7)
-            Dim at = Convert.ToInt32(frame.Substring(1, 6), 16)
+            Dim at = Convert.ToInt32(frame.Substring(1, 6), 16) * 256
             If ok And at >= FLASH_START And at + 1023 <= FLASH_END Then
                 For i = at To at + 1023 : Flash(i) = &HFF : Next
             End If
-            Log("erase " & frame.Substring(1, 6) & If(ok, " ok", " bad crc"))
+            Log("erase " & at.ToString("X6") & If(ok, " ok", " bad crc"))
             Send(If(ok, "31", "30"))
         ElseIf frame(0) = "2"c Then
             If frame.Length = 2063 Then
                 Cmd.Clear()
                 Dim ok = FrameCrcRight(frame, 2055)
-                Dim at = Convert.ToInt32(frame.Substring(1, 6), 16)
+                Dim at = Convert.ToInt32(frame.Substring(1, 6), 16) * 256
                 If ok And at >= FLASH_START And at + 1023 <= FLASH_END Then
                     For i = 0 To 1023 : Flash(at + i) = Convert.ToByte(frame.Substring(7 + i * 2, 2), 16) : Next
                 End If
-                Log("write " & frame.Substring(1, 6) & If(ok, " ok", " bad crc"))
+                Log("write " & at.ToString("X6") & If(ok, " ok", " bad crc"))
                 Send(If(ok, "CRC1" & LF, "CRC0" & LF))
             ElseIf frame.Length Mod 16 = 0 Then
                 Send("PP")

@@ -60,6 +60,11 @@ Friend Module Rig
         Ui.Run(Sub() Assert.True(Ui.WaitFor(Function() File.Exists("COM7") AndAlso Form.lblComStatus.Text = "Connected", 20), "not connected"))
     End Sub
 
+    ''' <summary>Pulls the stand-in's cable out ("unplug") or puts it back ("plug").</summary>
+    Public Sub Cable(ByVal action As String)
+        Repeater.StandardInput.WriteLine(action)
+    End Sub
+
     Public Sub Unplug()
         If Repeater Is Nothing Then Exit Sub
         Repeater.StandardInput.WriteLine("quit")
