@@ -49,6 +49,8 @@ Module Print_Renamed
         PrintDialog1.Document = PrintDocument1
         If PrintDialog1.ShowDialog() = DialogResult.OK Then
             PrintDocument1.Print()
+            ' Mono keeps the controller that Print used, and a later preview would print with it.
+            PrintDocument1.PrintController = Nothing
         End If
 
         PrintRadioData = True

@@ -64,9 +64,6 @@ Public Class PrintTests
                    Rig.Enter(f.rtbCallHangTime, "250")
                    Ui.OnDialog = Sub(d) d.AcceptButton.PerformClick()
                    f.tsmPrint.PerformClick()
-                   ' Mono's PrintDocument keeps the StandardPrintController that Print() set, and its
-                   ' preview then prints instead of previewing; Windows does not keep it.
-                   GetType(frmMain).Assembly.GetType("QUARORIO.Print_Renamed").GetField("_PrintDocument1", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing).PrintController = Nothing
                End Sub)
         Dim pdf As String = Nothing
         For tries = 1 To 100
