@@ -46,10 +46,13 @@ Module Print_Renamed
         ' at that moment.
         Load_PBox()
 
+        ' Mono's print dialog wraps whatever controller the document holds, and its preview leaves
+        ' its own there, so Print starts from a standard one and drops it afterwards; a later
+        ' preview then puts its own controller in place.
+        PrintDocument1.PrintController = New StandardPrintController()
         PrintDialog1.Document = PrintDocument1
         If PrintDialog1.ShowDialog() = DialogResult.OK Then
             PrintDocument1.Print()
-            ' Mono keeps the controller that Print used, and a later preview would print with it.
             PrintDocument1.PrintController = Nothing
         End If
 

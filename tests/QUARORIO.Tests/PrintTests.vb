@@ -27,23 +27,28 @@ Public Class PrintTests
                End Sub)
     End Sub
 
+    ''' <summary>Opens Print Preview from the menu and returns the number of pages it shows.</summary>
+    Private Shared Function Preview(ByVal f As frmMain) As Integer
+        Dim pages As Array = Nothing
+        Ui.OnDialog = Sub(d)
+                          Dim control = CType(d, PrintPreviewDialog).PrintPreviewControl
+                          Dim field = control.GetType().GetField("page_infos", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                          control.Refresh()
+                          Ui.WaitFor(Function()
+                                         pages = CType(field.GetValue(control), Array)
+                                         Return pages IsNot Nothing AndAlso pages.Length > 0
+                                     End Function, 10)
+                          d.Close()
+                      End Sub
+        f.tsmPrintPreview.PerformClick()
+        Return If(pages Is Nothing, 0, pages.Length)
+    End Function
+
     <Fact>
     Public Sub Preview_shows_the_report_and_refuses_an_uncommitted_form()
         Ui.Run(Sub()
                    Dim f = Loaded()
-                   Dim pages As Array = Nothing
-                   Ui.OnDialog = Sub(d)
-                                     Dim preview = CType(d, PrintPreviewDialog).PrintPreviewControl
-                                     Dim field = preview.GetType().GetField("page_infos", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                                     preview.Refresh()
-                                     Ui.WaitFor(Function()
-                                                    pages = CType(field.GetValue(preview), Array)
-                                                    Return pages IsNot Nothing AndAlso pages.Length > 0
-                                                End Function, 10)
-                                     d.Close()
-                                 End Sub
-                   f.tsmPrintPreview.PerformClick()
-                   Assert.True(pages.Length >= 1, "no page")
+                   Assert.True(Preview(f) >= 1, "no page")
                    Assert.Contains("RALREDOR REPEATER MODEL: PRINERIO-465DMR", PBox.Text)
                    Assert.Contains("SN12345678", PBox.Text)
                    Assert.Contains("ACME 42", PBox.Text)
@@ -55,25 +60,34 @@ Public Class PrintTests
                End Sub)
     End Sub
 
+    ''' <summary>Preview, Print, Print, Preview, Print: each preview shows the report and each print
+    ''' puts it on the PDF printer.</summary>
     <Fact>
-    Public Sub Print_puts_the_report_on_paper()
+    Public Sub Print_and_preview_in_any_order_put_the_report_on_paper()
         Dim folder = If(Environment.GetEnvironmentVariable("QUARORIO_PDF_DIR"), "/tmp/quarorio-pdf")
         Dim before = Directory.GetFiles(folder)
         Ui.Run(Sub()
                    Dim f = Loaded()
                    Rig.Enter(f.rtbCallHangTime, "250")
-                   Ui.OnDialog = Sub(d) d.AcceptButton.PerformClick()
-                   f.tsmPrint.PerformClick()
+                   Assert.True(Preview(f) >= 1, "first preview")
+                   For Each step1 In {"print", "print", "preview", "print"}
+                       If step1 = "preview" Then
+                           Assert.True(Preview(f) >= 1, "preview after a print")
+                       Else
+                           Ui.OnDialog = Sub(d) d.AcceptButton.PerformClick()
+                           f.tsmPrint.PerformClick()
+                       End If
+                   Next
                End Sub)
-        Dim pdf As String = Nothing
+        Dim pdfs As String() = {}
         For tries = 1 To 100
-            pdf = Directory.GetFiles(folder).Except(before).FirstOrDefault()
-            If pdf IsNot Nothing Then Exit For
+            pdfs = Directory.GetFiles(folder).Except(before).ToArray()
+            If pdfs.Length >= 3 Then Exit For
             Threading.Thread.Sleep(200)
         Next
-        Assert.NotNull(pdf)
+        Assert.Equal(3, pdfs.Length)
         Threading.Thread.Sleep(1000)
-        Dim text = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Dim text = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdfs.Last() & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
         Assert.Contains("PRINERIO-465DMR", text)
         Assert.Contains("SN12345678", text)
         Assert.Contains("ACME 42", text)
