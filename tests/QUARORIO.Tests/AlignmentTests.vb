@@ -65,6 +65,7 @@ Public Class AlignmentTests
         Ui.Run(Sub()
                    Dim f = Aligned()
                    f.btnDevBal.PerformClick()
+                   Assert.Equal(f.lblTXFrequency.AccessibleDescription & "470.000000 MHz", f.lblTXFrequency.Text)
                    Assert.Contains("*9802" & vbLf & "*1705" & vbLf & "*266E" & vbLf, Rig.Received())
                    ' The stand-in puts the channel (465.0125 MHz) on the line through the 450 and
                    ' 470 MHz points: 100 + (200 - 100) * 0.750625 = 175.
