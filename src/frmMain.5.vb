@@ -319,11 +319,12 @@ Partial Friend Class frmMain
             flpMain.Visible = False
             Beep()
             ' The not-detected message is skipped while InBoot is True, but the read still ends
-            ' here.
+            ' here. The re-flash that set InBoot is over by now, so later upgrades enter boot mode.
             If InBoot = False Then
 
                 MsgBox("Repeater is not detected! Try cycling the power of the repeater.", MsgBoxStyle.Critical, "Repeater not Detected!")
             End If
+            InBoot = False
 
             Me.BringToFront()
             ResetStatusBar()

@@ -55,14 +55,19 @@ Public Class FirmwareTests
                    Ui.Answers.Enqueue(DialogResult.Yes)
                    Ui.OnDialog = Sub(d) Ui.Choose(d, Srec(8))
                    f.tsmRead_Repeater.PerformClick()
-                   InBoot = False
                    Assert.Contains("Firmware in the radio is corrupt", Ui.Messages(0))
                    Assert.Contains("Upgrade firmware complete", Ui.Messages.Last())
+                   Dim log = Rig.Received()
+                   Assert.DoesNotContain("*77", log)
+                   Assert.Contains("write 00A000 ok", log)
+                   Assert.Contains("application checks out", log)
+                   ' A later upgrade in the same session asks the application for boot mode again.
+                   Assert.True(Ui.WaitFor(Function() Rig.Received().Contains("plugged in: application") AndAlso f.lblComStatus.Text = "Connected", 20))
+                   Ui.Messages.Clear()
+                   Upgrade(f, Srec(8))
+                   Assert.Contains("*77", Rig.Received())
+                   Assert.Contains("Upgrade firmware complete", Ui.Messages.Last())
                End Sub)
-        Dim log = Rig.Received()
-        Assert.DoesNotContain("*77", log)
-        Assert.Contains("write 00A000 ok", log)
-        Assert.Contains("application checks out", log)
     End Sub
 
     <Fact>
