@@ -11,8 +11,10 @@
 '   dialog waits for the byte that ends the recording.
 ' - The 240-byte settings image lives in repeater-image.bin in the state folder (defaults built
 '   from the named fields at PRINERIO_DMR_EEPROM's offsets), its auxiliary copy in
-'   repeater-aux.bin, the usage words in repeater-usage.bin. The usage dump (U) is the eight
-'   counters at word addresses 00-1C, then the twelve event words at 24-50 that *0100aa clears.
+'   repeater-aux.bin, the usage words in repeater-usage.bin. An S00/C00 write keeps the serial
+'   number (bytes 47-56), which only a factory-mode *02 write changes. The usage dump (U) is the
+'   eight counters at word addresses 00-1C, then the twelve event words at 24-50 that *0100aa
+'   clears.
 ' - Balance and deviation read-backs are interpolated at the channel's frequency between the auto
 '   points at the alignment frequencies (bytes 24-29).
 ' - --boot starts it in boot-loader mode; *77 there, and 8 or 9 back, re-enumerate it: the link and
@@ -338,7 +340,8 @@ Module Program
             If Uri.IsHexDigit(c) AndAlso WritePos < 240 Then
                 HexPending &= c
                 If HexPending.Length = 2 Then
-                    Image(WritePos) = Convert.ToByte(HexPending, 16)
+                    ' The serial number (bytes 47-56) is set in factory mode only.
+                    If WritePos < 47 OrElse WritePos > 56 Then Image(WritePos) = Convert.ToByte(HexPending, 16)
                     WritePos += 1
                     HexPending = ""
                 End If

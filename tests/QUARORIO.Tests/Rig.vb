@@ -84,3 +84,18 @@ Friend Module Rig
         Raise("rtb_KeyPress", box, New System.Windows.Forms.KeyPressEventArgs(ChrW(13)))
     End Sub
 End Module
+
+''' <summary>The tests' one collection: when it is over, the stand-in plugged in last is pulled
+''' out.</summary>
+<CollectionDefinition("UI")>
+Public Class UiCollection
+    Implements ICollectionFixture(Of UiCollection.Cleanup)
+
+    Public Class Cleanup
+        Implements IDisposable
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Unplug()
+        End Sub
+    End Class
+End Class
