@@ -22,7 +22,7 @@
 '   and some seconds later it comes back in the other mode with a fresh pseudo-terminal.
 ' - Every command received is written, a line each, to the log file (--log).
 ' - "unplug" and "plug" on stdin pull the cable out and put it back, each telling the program as
-'   re-enumeration does.
+'   re-enumeration does; "quit" and Ctrl-C pull it out and tell it too.
 ' Options: --port N (7), --dir FOLDER (.), --state FOLDER (the --dir folder), --log FILE, --boot,
 ' --record-seconds S (3), --replug-seconds S (3).
 Imports System.Runtime.InteropServices
@@ -115,6 +115,7 @@ Module Program
 
         AddHandler Console.CancelKeyPress, Sub(s, e)
                                                Unplug()
+                                               PostDeviceChange()
                                                Environment.Exit(0)
                                            End Sub
         Dim stdin As New Thread(Sub()
@@ -126,6 +127,7 @@ Module Program
                                                 SyncLock WriteLock
                                                     Unplug()
                                                 End SyncLock
+                                                PostDeviceChange()
                                                 Environment.Exit(0)
                                             Case "unplug"
                                                 SyncLock WriteLock
