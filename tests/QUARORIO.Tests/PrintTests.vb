@@ -69,15 +69,15 @@ Public Class PrintTests
         Ui.Run(Sub()
                    Dim f = Loaded()
                    Rig.Enter(f.rtbCallHangTime, "250")
+                   Dim PrintIt = Sub()
+                                     Ui.OnDialog = Sub(d) d.AcceptButton.PerformClick()
+                                     f.tsmPrint.PerformClick()
+                                 End Sub
                    Assert.True(Preview(f) >= 1, "first preview")
-                   For Each step1 In {"print", "print", "preview", "print"}
-                       If step1 = "preview" Then
-                           Assert.True(Preview(f) >= 1, "preview after a print")
-                       Else
-                           Ui.OnDialog = Sub(d) d.AcceptButton.PerformClick()
-                           f.tsmPrint.PerformClick()
-                       End If
-                   Next
+                   PrintIt()
+                   PrintIt()
+                   Assert.True(Preview(f) >= 1, "preview after a print")
+                   PrintIt()
                End Sub)
         Dim pdfs As String() = {}
         For tries = 1 To 100
