@@ -95,8 +95,8 @@ CorruptRadio:
         Ctr = 482   'read/write all of eeprom
         ' The reply has 6 characters before the 241 memory bytes, which start at position 7 of
         ' Echo.
-        SendCommandToRadio("*08", 240, Echo)
-        If Len(Echo) < 240 Then
+        SendCommandToRadio("*08", 247, Echo)
+        If Len(Echo) < 247 Then
             ListenForModel = False
             Exit Function
         End If
@@ -124,8 +124,9 @@ CorruptRadio:
                 Name = "Unrecognized"
             End If
             SendChar("*06" & Chr(13), 33, 500, Echo) 'software version
-            ' The version is the 5 characters from "44.", e.g. "44.12" gives Rev 44.12.
-            VerStr = Mid(Echo, InStr(Echo, "44."), 5)
+            ' The version is the 5 characters from "44.", e.g. "44.12" gives Rev 44.12. A reply
+            ' without "44." leaves it empty.
+            If InStr(Echo, "44.") Then VerStr = Mid(Echo, InStr(Echo, "44."), 5)
             Rev = Val(VerStr)
             RadioData.ProductID.FirmwareVersion = VerStr
             mem_map_id = 105
@@ -988,7 +989,7 @@ RetryPort:
         Do
             Avail = frmMain.SerialPort1.BytesToRead  'check for bytes to read
             CheckTime = Timer
-        Loop Until (Avail >= count) Or CheckTime > StartTime + waittime
+        Loop Until (Avail >= count) Or CheckTime > StartTime + waittime Or CheckTime < StartTime
 
         Avail = frmMain.SerialPort1.BytesToRead  'check for bytes to read
         If Avail = 0 And count <> 0 Then
@@ -1073,7 +1074,7 @@ CORRUPTPORT:
                 System.Windows.Forms.Application.DoEvents()
                 avail = frmMain.SerialPort1.BytesToRead  'check for bytes to read
                 CheckTime = Timer
-            Loop Until (avail >= 2) Or CheckTime > StartTime + StartWt
+            Loop Until (avail >= 2) Or CheckTime > StartTime + StartWt Or CheckTime < StartTime
 
             avail = frmMain.SerialPort1.BytesToRead  'check for bytes to read
             If avail = 0 Then
@@ -1107,7 +1108,7 @@ CORRUPTPORT:
         Do
             avail = frmMain.SerialPort1.BytesToRead  'check for bytes to read
             CheckTime = Timer
-        Loop Until (avail >= (num_echo - EchCtr)) Or CheckTime >= (StartTime + StartWt)
+        Loop Until (avail >= (num_echo - EchCtr)) Or CheckTime >= (StartTime + StartWt) Or CheckTime < StartTime
 
         avail = frmMain.SerialPort1.BytesToRead  'check for bytes to read
         If avail = 0 Then

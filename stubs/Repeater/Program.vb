@@ -24,7 +24,7 @@
 ' - "unplug" and "plug" on stdin pull the cable out and put it back, each telling the program as
 '   re-enumeration does; "quit" and Ctrl-C pull it out and tell it too.
 ' Options: --port N (7), --dir FOLDER (.), --state FOLDER (the --dir folder), --log FILE, --boot,
-' --record-seconds S (3), --replug-seconds S (3).
+' --firmware VERSION (44.12), --record-seconds S (3), --replug-seconds S (3).
 Imports System.Runtime.InteropServices
 Imports System.Threading
 
@@ -55,7 +55,7 @@ Module Program
     Const O_NOCTTY As Integer = &H100
     Const CR As Char = ChrW(13)
     Const LF As Char = ChrW(10)
-    Const FW_VERSION As String = "44.12"
+    Dim FirmwareVersion As String = "44.12"
     Const FLASH_START As Integer = &HA000
     Const FLASH_END As Integer = &H1FFFF
 
@@ -91,6 +91,7 @@ Module Program
                 Case "--state" : i += 1 : StateDir = args(i)
                 Case "--log" : i += 1 : LogFile = args(i)
                 Case "--boot" : InBootMode = True
+                Case "--firmware" : i += 1 : FirmwareVersion = args(i)
                 Case "--record-seconds" : i += 1 : RecordSeconds = CInt(args(i))
                 Case "--replug-seconds" : i += 1 : ReplugSeconds = CInt(args(i))
             End Select
@@ -446,7 +447,7 @@ Module Program
 
     ''' <summary>The reply owed at the CR or LF that ends a command.</summary>
     Function LineReply(ByVal line As String) As String
-        If line = "V" Then Return FW_VERSION & CR & LF
+        If line = "V" Then Return FirmwareVersion & CR & LF
         If line = "Z" Then
             Array.Clear(Usage, 0, Usage.Length)
             SaveUsage()
@@ -461,7 +462,7 @@ Module Program
                     Dim word = Convert.ToInt32(arg.Substring(0, 4), 16) \ 4
                     If word <= 20 Then Usage(word) = Convert.ToUInt32(arg.Substring(4, 8), 16) : SaveUsage()
                 End If
-            Case "06" : Return "Firmware " & FW_VERSION & CR & LF
+            Case "06" : Return "Firmware " & FirmwareVersion & CR & LF
             Case "10"
                 If Not File.Exists(StatePath("aux")) Then Return "NO AUX" & CR & LF
                 Array.Copy(File.ReadAllBytes(StatePath("aux")), Image, 240)

@@ -36,7 +36,7 @@ Friend Module Rig
 
     ''' <summary>Plugs the stand-in in afresh, holding this settings image (its defaults when
     ''' Nothing), and waits until the program is connected to it.</summary>
-    Public Sub Plug(Optional ByVal image As Byte() = Nothing, Optional ByVal boot As Boolean = False)
+    Public Sub Plug(Optional ByVal image As Byte() = Nothing, Optional ByVal boot As Boolean = False, Optional ByVal firmware As String = "44.12")
         Ui.Run(Sub() Ui.WaitFor(Function() True))
         Unplug()
         For Each name In {"image", "usage", "aux"}
@@ -54,7 +54,7 @@ Friend Module Rig
         Do Until File.Exists(IO.Path.Combine(stubs, "stubs", "bin", "Repeater.exe"))
             stubs = IO.Path.GetDirectoryName(stubs)
         Loop
-        Dim start As New ProcessStartInfo("mono", """" & IO.Path.Combine(stubs, "stubs", "bin", "Repeater.exe") & """ --dir . --log log.txt --replug-seconds 2 --record-seconds 2" & If(boot, " --boot", "")) With {
+        Dim start As New ProcessStartInfo("mono", """" & IO.Path.Combine(stubs, "stubs", "bin", "Repeater.exe") & """ --dir . --log log.txt --replug-seconds 2 --record-seconds 2 --firmware " & firmware & If(boot, " --boot", "")) With {
             .UseShellExecute = False, .RedirectStandardInput = True, .WorkingDirectory = Folder}
         Repeater = Process.Start(start)
         Ui.Run(Sub() Assert.True(Ui.WaitFor(Function() File.Exists("COM7") AndAlso Form.lblComStatus.Text = "Connected", 20), "not connected"))
