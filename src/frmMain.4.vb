@@ -358,11 +358,11 @@ Partial Friend Class frmMain
         ' Indexes 0 and 1 both store 0. Any other index, including -1 when nothing is selected,
         ' stores 1.
         Select Case cmbDMR_CallType.SelectedIndex
-            Case 0 'Individual
+            Case 0 'All Call
                 RadioData.DMRPrefs.CallType = 0
-            Case 1 'Group
+            Case 1 'Group Call
                 RadioData.DMRPrefs.CallType = 0
-            Case Else 'All Call
+            Case Else 'Private Call
                 RadioData.DMRPrefs.CallType = 1
         End Select
 
@@ -402,6 +402,8 @@ L1:
         ' The reply must contain "?". Otherwise programming stops before any data is sent.
         If InStr(Echo, "?") = 0 Then
             MsgBox("App ping failed")
+            ResetStatusBar()
+            Cursor = Cursors.Default
             Exit Sub
         End If
 
@@ -413,6 +415,8 @@ L1:
             MsgBox("Repeater is not detected!", CType(MsgBoxStyle.OkOnly + _
                                                       MsgBoxStyle.Critical, MsgBoxStyle), "No Repeater!")
             BringToFront()
+            ResetStatusBar()
+            Cursor = Cursors.Default
             Exit Sub
         End If
 

@@ -329,6 +329,8 @@ Partial Friend Class frmMain
             Me.BringToFront()
             ResetStatusBar()
             Me.Cursor = Cursors.Default
+            reading = False
+            LoadingFormData = False
             Exit Sub
         End If
 
@@ -347,6 +349,8 @@ Partial Friend Class frmMain
             ResetStatusBar()
             ResetStatusBar()
             Me.Cursor = Cursors.Default
+            reading = False
+            LoadingFormData = False
             Exit Sub
         End If
         If TempS = "Unrecognized" Then
@@ -356,6 +360,8 @@ Partial Friend Class frmMain
             ResetStatusBar()
             ResetStatusBar()
             Me.Cursor = Cursors.Default
+            reading = False
+            LoadingFormData = False
             Exit Sub
         End If
 
@@ -374,7 +380,8 @@ Partial Friend Class frmMain
             ResetStatusBar()
             ResetStatusBar()
             Me.Cursor = Cursors.Default
-
+            reading = False
+            LoadingFormData = False
             Exit Sub
 
         End If
