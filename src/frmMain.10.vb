@@ -111,7 +111,7 @@ Partial Friend Class frmMain
                     End If
                     OldValue = CurText.Text
                 Else
-                    ' A zero or unreadable entry restores the last accepted frequency.
+                    ' A zero, unreadable or out-of-range entry restores the last accepted frequency.
                     If (Val(temp) = 0) Then
                         CurText.ForeColor = Color.Red
                         MsgBox("Frequency entered is outside the radio's specified range of " & RadioData.ReadOnlys.RADFRQL & " to " & RadioData.ReadOnlys.RADFRQH & " MHz.", 48, "Warning!")
@@ -122,7 +122,6 @@ Partial Friend Class frmMain
                             CurText.ForeColor = Color.Red
                             MsgBox("Frequency entered is outside the radio's specified range of " & RadioData.ReadOnlys.RADFRQL & " to " & RadioData.ReadOnlys.RADFRQH & " MHz.", 48, "Warning!")
                             CurText.ForeColor = Color.Black
-                            OldValue = Format$(Val(CurText.Text), "###.000000")
                             CurText.Text = OldValue
                         End If
                     End If
@@ -351,7 +350,7 @@ Partial Friend Class frmMain
                 lblTXFrequency.Text = lblTXFrequency.AccessibleDescription & Format(Val(rtbTxFreq.Text), "###.000000") & " MHz"
                 ' The RX trim frequency is shown 43.65 MHz below the RX entry, e.g. 469.000000
                 ' gives 425.350000.
-                lblRXFreqTrim.Text = lblRXFreqTrim.AccessibleDescription & Format(Val((rtbRxFreq.Text) - 43.65), "###.000000") & " MHz"
+                lblRXFreqTrim.Text = lblRXFreqTrim.AccessibleDescription & Format(Val(rtbRxFreq.Text) - 43.65, "###.000000") & " MHz"
                 lblRXFreqTrim.Visible = True
             Case 2
                 lblTXFrequency.Text = lblTXFrequency.AccessibleDescription & Format(RadioData.ReadOnlys.RADFRQH, "###.000000") & " MHz"
@@ -483,8 +482,7 @@ Partial Friend Class frmMain
 
         If Comm.SendCommandToRadio(cmd, 12, Echo, 5000) Then
         End If
-        ' Same 32768 offset as the deviation; rbCustomBal_CheckedChanged only removes it when the
-        ' stored value is above 32768.
+        ' Same 32768 offset as the deviation; rbCustomBal_CheckedChanged removes it again.
         RadioData.FreqInfo.Ch0Bal = rtbMODBAL.Text + 32768
         Me.Cursor = Cursors.Default ' Display the normal cursor
     End Sub
@@ -516,12 +514,11 @@ Partial Friend Class frmMain
         If rbCustomBal.Checked AndAlso Starting Then
             temp = MsgBox("Adjusting " & rbCustomBal.Text & " will remove the Auto Align values from the channel and is not recomended. Do you wish to continue?", MsgBoxStyle.YesNo, "Warning!")
             Starting = False
-            ' On No the auto balance option is checked again and its handler is called directly so
-            ' its setup is sent to the repeater.
+            ' On No the auto balance option is checked again; its handler then sends its setup to
+            ' the repeater.
             If temp = MsgBoxResult.No Then
                 rbCustomBal.Checked = False
                 rbAutoBalU1.Checked = True
-                rbAutoBalU_CheckedChanged(rbAutoBalU1, New System.EventArgs())
             End If
         End If
         Me.Cursor = Cursors.WaitCursor ' Display the waiting cursor
@@ -539,10 +536,9 @@ Partial Friend Class frmMain
             End If
             rb300HzModSetup.Checked = True
             Sleep(100)
-            ' Only values above 32768 lose the offset; a value of exactly 32768 or below is sent
-            ' unchanged.
+            ' Values from 32768 up lose the offset; a value below 32768 is sent unchanged.
             temp = RadioData.FreqInfo.Ch0Dev
-            If temp > 32768 Then
+            If temp >= 32768 Then
                 temp = temp - 32768
             End If
             cmd = "*20" & formattedHexint(temp, 2)
@@ -550,7 +546,7 @@ Partial Friend Class frmMain
             End If
             Sleep(100)
             temp = RadioData.FreqInfo.Ch0Bal
-            If temp > 32768 Then
+            If temp >= 32768 Then
                 temp = temp - 32768
             End If
 

@@ -14,11 +14,10 @@ Partial Class frmMain
 
                 If msg = MsgBoxResult.No Then
                     rbCustomDev.Checked = False
+                    ' Checking rbAutoBalU1 raises its handler, which sends its setup. Execution then
+                    ' continues below, where rbCustomDev is now unchecked and only the Else branch
+                    ' runs.
                     rbAutoBalU1.Checked = True
-                    ' The handler is called directly with rbAutoBalU1 as sender so that its
-                    ' sender.Checked test sees a checked control. Execution then continues below,
-                    ' where rbCustomDev is now unchecked and only the Else branch runs.
-                    rbAutoBalU_CheckedChanged(rbAutoBalU1, New EventArgs())
                 End If
             End If
         End If
@@ -45,9 +44,9 @@ Partial Class frmMain
 
             Sleep(100)
             Dim CustomDev As Integer = Types.RadioData.FreqInfo.Ch0Dev
-            ' Values above 32768 are reduced by 32768 before sending, for example 32800 becomes
-            ' 32; exactly 32768 is sent unchanged.
-            If CustomDev > 32768 Then
+            ' Values from 32768 up are reduced by 32768 before sending, for example 32800 becomes
+            ' 32 and 32768 becomes 0.
+            If CustomDev >= 32768 Then
                 CustomDev = CustomDev - 32768
             End If
 
@@ -57,7 +56,7 @@ Partial Class frmMain
             Sleep(100)
 
             Dim customBal As Integer = Types.RadioData.FreqInfo.Ch0Bal
-            If customBal > 32768 Then
+            If customBal >= 32768 Then
                 customBal = customBal - 32768
             End If
 

@@ -320,7 +320,7 @@ Partial Friend Class frmMain
 
                 If ZeroOrNine = 0 Then e.Handled = True
 
-            Case "rtbDestID"
+            Case "rtbDMR_DestID"
                 Select Case e.KeyChar
                     Case Chr(8)
                     Case Chr(27)

@@ -72,14 +72,14 @@ Partial Friend Class frmMain
 
     Public Function check_rtbTXTimeOutTimer(ByRef sender As Object) As Boolean
         Dim returnVal As Boolean = False
-        ' An empty box gets the last accepted text back first, because CDbl cannot convert an
-        ' empty string.
+        ' An empty box gets the last accepted text back first; if there is none, Val reads it as
+        ' 0.
         If sender.Text = "" And OldValue <> "" Then
             sender.Text = OldValue
         End If
         ' Rounds to one decimal before the range check: "12.34" becomes 123.4, then 123, then
         ' "12.3". Values above 3276.7 make CShort throw OverflowException.
-        sender.Text = (CShort(CDbl(sender.Text) * 10) / (10)).ToString()
+        sender.Text = (CShort(Val(sender.Text) * 10) / (10)).ToString()
         sender.SelectionAlignment = HorizontalAlignment.Center
         If Range.CompareMinMax(sender) Then
             Dim val As Int32 = sender.Text
@@ -107,7 +107,7 @@ Partial Friend Class frmMain
         If sender.Text = "" And OldValue <> "" Then
             sender.Text = OldValue
         End If
-        sender.Text = (CShort(CDbl(sender.Text) * 10) / (10)).ToString()
+        sender.Text = (CShort(Val(sender.Text) * 10) / (10)).ToString()
         sender.SelectionAlignment = HorizontalAlignment.Center
         If Range.CompareMinMax(sender) Then
             Dim val As Int32 = sender.Text
