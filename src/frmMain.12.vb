@@ -71,9 +71,9 @@ Partial Friend Class frmMain
                     .SelectedText = "To adjust TX Frequency of this repeater:" & (vbCr)
                     .SelectionIndent = 14
                     .SelectionHangingIndent = 16
-                    ' These steps quote fixed frequencies instead of the values in rtbTxFreq and
-                    ' rtbRxFreq, unlike the rbCentrFreq text.
-                    .SelectedText = "1.  Set Test Receiver to the ""Transmit Frequency""  of 469.000 MHz " & " MHz." & (vbCr)
+                    ' These steps quote the fixed trim frequencies that SetAlignFreqDisp(0) shows,
+                    ' not the values in rtbTxFreq and rtbRxFreq as the rbCentrFreq text does.
+                    .SelectedText = "1.  Set Test Receiver to the ""Transmit Frequency""  of 469.000 MHz." & (vbCr)
                     .SelectedText = "2.  Press the ""Transmit"" button." & vbCr
                     .SelectedText = "3.  The repeater will transmit on the ""Transmit Frequency""." & vbCr
                     .SelectedText = "4.  Using the scroll bar, set the frequency adjustment for best center frequency." & (vbCr)
@@ -84,7 +84,7 @@ Partial Friend Class frmMain
                     .SelectedText = "To adjust ""RX Frequency"" trim of this repeater:" & (vbCr)
                     .SelectionIndent = 14
                     .SelectionHangingIndent = 16
-                    .SelectedText = "1.  Set Test Receiver to the ""Receive Frequency"" of 425.000 MHz " & " MHz." & (vbCr)
+                    .SelectedText = "1.  Set Test Receiver to the ""Receive Frequency"" of 425.000 MHz." & (vbCr)
                     .SelectedText = "2.  Using the scroll bar, set the frequency adjustment for best receive frequency." & (vbCr)
                     .SelectedText = "3.  When finished tuning, press the ""Program Repeater"" button save the changes." & vbCr
                     .SelectedText = vbCr & "Note:" & vbCr
@@ -113,10 +113,9 @@ Partial Friend Class frmMain
                     .SelectionIndent = 14
                     .SelectionHangingIndent = 16
                     ' The receive frequency shown here is the typed value minus 43.65, with six
-                    ' decimals. For example, "468.65" gives "425.000000". CDbl reads the text with
-                    ' the current culture and throws InvalidCastException on empty or non-numeric
-                    ' text, so none of the remaining lines of this help text get written.
-                    .SelectedText = "1.  Set Test Receiver to the ""Receive Frequency"" of " & Format(Val(CDbl(rtbRxFreq.Text) - 43.65), "###.000000") & "  MHz." & (vbCr)
+                    ' decimals. For example, "468.65" gives "425.000000". Val reads empty or
+                    ' non-numeric text as 0.
+                    .SelectedText = "1.  Set Test Receiver to the ""Receive Frequency"" of " & Format(Val(rtbRxFreq.Text) - 43.65, "###.000000") & "  MHz." & (vbCr)
                     .SelectedText = "2.  Using the scroll bar, set the frequency adjustment for best receive frequency." & (vbCr)
                     .SelectedText = "3.  When finished tuning, press the ""Program Repeater"" button save the changes." & vbCr
                     .SelectedText = vbCr & "Note:" & vbCr

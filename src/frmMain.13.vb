@@ -118,7 +118,6 @@ Partial Friend Class frmMain
         Dim Rcvd As Integer = hex2numDbl(Mid(Echo, 11, 2))
         rtbMODBAL.Text = Rcvd
         rtbMODBAL.SelectionAlignment = HorizontalAlignment.Center
-        If rtbMODBAL.Text = "0" Then Stop
 
         Types.RadioData.FreqInfo.Ch0Bal = Rcvd
         Cursor = Cursors.Default
@@ -147,7 +146,6 @@ Partial Friend Class frmMain
 
         rtbMODBAL.Text = Rcvd
         rtbMODBAL.SelectionAlignment = HorizontalAlignment.Center
-        If rtbMODBAL.Text = "0" Then Stop
 
         lblSumCustomBal.Text = rtbMODBAL.Text
         Types.RadioData.FreqInfo.Ch0Bal = Rcvd

@@ -102,7 +102,6 @@ Partial Friend Class frmMain
       Else : sender.text = OldValue
       End If
       If sender.Text = "" And OldValue <> "" Then sender.text = OldValue
-      If sender.text = "0" Then Stop   'this is a Q&D test!
       lblSumCustomBal.Text = sender.Text
       sender.SelectionAlignment = HorizontalAlignment.Center
    End Function
@@ -119,7 +118,6 @@ Partial Friend Class frmMain
          ADJUST_BACK = hex2numDbl(Mid(Echo, 11, 2))
          rtbMODBAL.Text = ADJUST_BACK
          rtbMODBAL.SelectionAlignment = HorizontalAlignment.Center
-         If rtbMODBAL.Text = "0" Then Stop
          ' The custom balance summary follows the value written back into the balance box, not the
          ' auto balance entry.
          lblSumCustomBal.Text = rtbMODBAL.Text
@@ -145,7 +143,6 @@ Partial Friend Class frmMain
          ADJUST_BACK = hex2numDbl(Mid(Echo, 11, 2))
          rtbMODBAL.Text = ADJUST_BACK
          rtbMODBAL.SelectionAlignment = HorizontalAlignment.Center
-         If rtbMODBAL.Text = "0" Then Stop
          lblSumCustomBal.Text = rtbMODBAL.Text
          check_rtbABALL1 = True
          Me.Cursor = Cursors.Default

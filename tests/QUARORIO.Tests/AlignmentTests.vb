@@ -57,6 +57,10 @@ Public Class AlignmentTests
                    f.btnTransmit.PerformClick()
                    Assert.Equal("*46C8", LastSent())
                    f.btnReceive.PerformClick()
+                   f.rtbRxFreq.Text = ""
+                   f.rbCentrFreq.Checked = True
+                   Assert.Contains("best receive frequency", QUARORIO.My.MyProject.Forms.frmHelp.rtbFactoryAlignHelp.Text)
+                   Assert.Equal(Cursors.Default, f.Cursor)
                End Sub)
     End Sub
 
@@ -84,6 +88,11 @@ Public Class AlignmentTests
                    f.rbAutoBalU1.Checked = True
                    f.rbCustomDev.Checked = True
                    Assert.Equal(warnings, Ui.Messages.Count)
+                   Dim sent = Rig.Received().Length
+                   Ui.Answers.Enqueue(DialogResult.No)
+                   f.rbCustomBal.Checked = True
+                   Assert.True(f.rbAutoBalU1.Checked)
+                   Assert.Equal(2, Rig.Received().Substring(sent).Split({"*9802"}, StringSplitOptions.None).Length)
                End Sub)
     End Sub
 
@@ -238,6 +247,26 @@ Public Class AlignmentTests
                    Ui.OnDialog = Sub(d) CType(d, diaRecPlayMsgs).Cancel_Button.PerformClick()
                    f.cmdRecordVoiceMsg.PerformClick()
                    Assert.Equal("*6000", LastSent())
+                   ' Cancel while recording ends the wait; else a ping's answer ends it seconds later.
+                   Dim pinged = False
+                   Ui.OnDialog = Sub(d)
+                                     Dim cancel As New System.Windows.Forms.Timer With {.Interval = 300, .Enabled = True}
+                                     Dim ping As New System.Windows.Forms.Timer With {.Interval = 8000, .Enabled = True}
+                                     AddHandler cancel.Tick, Sub()
+                                                                 cancel.Stop()
+                                                                 CType(d, diaRecPlayMsgs).Cancel_Button.PerformClick()
+                                                             End Sub
+                                     AddHandler ping.Tick, Sub()
+                                                               ping.Stop()
+                                                               pinged = True
+                                                               f.SerialPort1.Write("?")
+                                                           End Sub
+                                     CType(d, diaRecPlayMsgs).btnRecordVoice.PerformClick()
+                                     ping.Dispose()
+                                 End Sub
+                   f.cmdRecordVoiceMsg.PerformClick()
+                   Assert.Equal("*6000", LastSent())
+                   Assert.False(pinged)
                    f.cmdPlayVoiceMsg.PerformClick()
                    Assert.Equal("*6101", LastSent())
                End Sub)

@@ -55,11 +55,15 @@ Public Class RepeaterTests
                    Rig.Enter(f.rtbRxFreq, "")
                    Assert.Equal("460.012500", f.rtbRxFreq.Text)
                    Rig.Enter(f.rtbTxFreq, "480.000000")
+                   Assert.Equal("465.012500", f.rtbTxFreq.Text)
                    Assert.Equal("465012500", RadioData.FreqInfo.TXFreq)
                    Assert.Equal(3, Ui.Messages.Count)
                    Assert.Contains("is not a valid frequency", Ui.Messages(0))
                    Assert.Contains("outside the radio's specified range of 450 to 470 MHz", Ui.Messages(1))
                    Assert.Contains("outside the radio's specified range of 450 to 470 MHz", Ui.Messages(2))
+                   f.rtbTXTimeOutTimer.Text = ""
+                   Rig.Enter(f.rtbTXTimeOutTimer, "")
+                   Assert.Equal("0", f.rtbTXTimeOutTimer.Text)
                    Rig.Enter(f.rtbTxFreq, "466.003125")
                    Assert.Equal("466.003125", f.rtbTxFreq.Text)
                    Assert.Equal("466003125", RadioData.FreqInfo.TXFreq)
@@ -76,6 +80,38 @@ Public Class RepeaterTests
                End Sub)
         Assert.Contains("*21466003125", Rig.Received())
         Assert.Contains("*22466003125", Rig.Received())
+    End Sub
+
+    <Fact>
+    Public Sub Read_takes_a_firmware_version_outside_the_44_series()
+        Rig.Plug(RadioDataTests.Image(), firmware:="45.01")
+        Ui.Run(Sub()
+                   Read(Rig.Form)
+                   Assert.Equal("465.012500", Rig.Form.rtbTxFreq.Text)
+                   Assert.Equal("", Rig.Form.lblSUM_FirmwareVersion.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Read_and_Program_stop_cleanly_when_the_boot_loader_answers()
+        Rig.Plug(RadioDataTests.Image())
+        Ui.Run(Sub() Read(Rig.Form))
+        Rig.Plug(boot:=True)
+        Ui.Run(Sub()
+                   Dim f = Rig.Form
+                   Ui.Messages.Clear()
+                   Ui.Answers.Enqueue(DialogResult.No)
+                   f.tsmRead_Repeater.PerformClick()
+                   Assert.Contains("Repeater is not detected!", Ui.Messages.Last())
+                   ' The form is no longer loading, so a changed call type is kept.
+                   RadioData.DMRPrefs.CallType = 0
+                   f.cmbDMR_CallType.SelectedIndex = 1
+                   f.cmbDMR_CallType.SelectedIndex = 2
+                   Assert.Equal(1, RadioData.DMRPrefs.CallType)
+                   f.tsmProgram_Repeater.PerformClick()
+                   Assert.Contains(Ui.Messages, Function(m) m.Contains("App ping failed"))
+                   Assert.Equal(Cursors.Default, f.Cursor)
+               End Sub)
     End Sub
 
     <Fact>
