@@ -31,12 +31,12 @@ Public Class diaRecPlayMsgs
         i = Len(Echo)
 
         Cancel_Button.Focus()
-        ' Spins with no timeout until any byte is waiting on the port; the bytes are not read
-        ' here, and DoEvents keeps the dialog responsive meanwhile.
+        ' Spins until any byte is waiting on the port or Cancel has closed the dialog; the bytes
+        ' are not read here, and DoEvents keeps the dialog responsive meanwhile.
         Do
             X = frmMain.SerialPort1.BytesToRead
             Application.DoEvents()
-        Loop While X <= 0
+        Loop While X <= 0 And Me.DialogResult = Windows.Forms.DialogResult.None
         Me.Cursor = Cursors.Default
         Me.Close()
 
