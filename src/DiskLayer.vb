@@ -59,10 +59,10 @@ Module DiskLayer
 
             Dim fw As String = RadioData.ProductID.FirmwareVersion                 'Firmware Version
             If fw = "" Then
-                fw = "0.00"
+                fw = "00.00"
             End If
-            ' Bytes 29-33 are written only for a five-character version; any other length,
-            ' including the "0.00" default, leaves them as they were after the last save, zero at
+            ' Bytes 29-33 are written only for a five-character version, such as the "00.00"
+            ' default; any other length leaves them as they were after the last save, zero at
             ' first.
             If Len(fw) = 5 Then
                 FileHeader(29) = Asc(Mid$(fw, 1, 1))
@@ -99,6 +99,7 @@ Module DiskLayer
     ''' </summary>
     Public Function readRadioData() As Boolean
         Dim FileHead(48) As Byte
+        Dim FileData(239) As Byte
         Dim Modelcheck As String
         Dim i As Integer
         Dim Fversion As String
@@ -129,15 +130,15 @@ Module DiskLayer
                 For i = 0 To 47                                     'Read in file header
                     FileHead(i) = reader.ReadByte()
                 Next
-                ' inbuf is filled before the ID is checked, so a rejected file still replaces its
-                ' contents.
+                ' The data is held apart until the ID is checked, so a rejected file leaves inbuf
+                ' as it was.
                 For i = 0 To 239
                     ' Reading past the end raises an error, so a short file has its missing data
                     ' bytes filled with zero.
                     Try
-                        inbuf(i) = reader.ReadByte
+                        FileData(i) = reader.ReadByte
                     Catch ex As Exception
-                        inbuf(i) = 0
+                        FileData(i) = 0
                     End Try
                 Next
 
@@ -157,6 +158,7 @@ Module DiskLayer
                 RadioData.ProductID.FirmwareVersion = Fversion
 
                 For i = 0 To 239
+                    inbuf(i) = FileData(i)
                     If i = 118 Then
                         i = i
                     End If

@@ -23,6 +23,14 @@ Public Class FileTests
         f.tsmOpenFile.PerformClick()
     End Sub
 
+    ''' <summary>Saves through File > Save under a new name and returns the file's bytes.</summary>
+    Private Shared Function Save(ByVal f As frmMain) As Byte()
+        Dim name = IO.Path.Combine(Rig.Folder, "saved" & Guid.NewGuid().ToString("N"))
+        Ui.OnDialog = Sub(d) Ui.Choose(d, name)
+        f.tsmSaveFile.PerformClick()
+        Return File.ReadAllBytes(name & ".rdf")
+    End Function
+
     <Fact>
     Public Sub Open_loads_a_settings_file_into_every_tab()
         Ui.Run(Sub()
@@ -36,15 +44,19 @@ Public Class FileTests
                    Assert.Equal("44.12", f.lblSUM_FirmwareVersion.Text)
                    Assert.True(f.tsmSaveFile.Enabled And f.tsmPrint.Enabled)
 
+                   ' A file with another ID is refused and leaves what would be saved as it was.
+                   Ui.Messages.Clear()
+                   Dim before = Save(f)
+                   Open(f, Saved("RRCP3", Enumerable.Repeat(CByte(&HFF), 240).ToArray()))
+                   Assert.Contains("Error reading data file...", Ui.Messages.Single())
+                   Assert.Equal(before, Save(f))
+
                    ' A short file loads, its missing bytes read as zero.
                    Open(f, Saved("RRCP5", RadioDataTests.Image().Take(150).ToArray()))
                    Assert.Equal("ACME 42", f.rtbCustID.Text)
                    Assert.Equal(0, f.cmb_ColorCode.SelectedIndex)
                    Assert.Equal(0UI, RadioData.DMRPrefs.SUID)
 
-                   Ui.Messages.Clear()
-                   Open(f, Saved("RRCP3", RadioDataTests.Image().Take(240).ToArray()))
-                   Assert.Contains("Error reading data file...", Ui.Messages.Single())
 
                    f.cbCCmode.Checked = True
                    Ui.OnDialog = Sub(d) Ui.Choose(d, Nothing, "Cancel")
