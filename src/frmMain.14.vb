@@ -216,9 +216,9 @@ Partial Friend Class frmMain
 
     Private Sub btnProgDateOfMan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProgDateOfMan.Click
 
-        ' Only the last two characters are stored. If the text is shorter than two characters, Mid
-        ' returns an empty string and Asc throws.
-        Dim myString As String = Microsoft.VisualBasic.Right(rtbYear.Text, 2)
+        ' Only the last two characters are stored; shorter text is padded with zeros, so "5"
+        ' becomes "05".
+        Dim myString As String = Microsoft.VisualBasic.Right("00" & rtbYear.Text, 2)
         RadioData.ReadOnlys.EEDOMYR = myString
         Dim Datanum As Integer
         Dim commandstr As String = "*02" & formattedHexint(96, 4)
@@ -231,7 +231,7 @@ Partial Friend Class frmMain
         SendCommandToRadio(commandstr & Chr(13), 58, Echo, 5000)
 
         ' The week goes to address 98 in a separate write after the year write to address 96.
-        myString = Microsoft.VisualBasic.Right(rtbWeek.Text, 2)
+        myString = Microsoft.VisualBasic.Right("00" & rtbWeek.Text, 2)
         RadioData.ReadOnlys.EEDOMWK = myString
         commandstr = "*02" & formattedHexint(98, 4)
         For Datanum = 1 To 2

@@ -36,6 +36,7 @@ Partial Friend Class frmMain
         Dim percent As Double
         Dim TempString As String
 
+        On Error GoTo BadUsage
         UpdateMessageStatusBarText("Usage Data", "Reading Repeater")
         SetStatusBar()
         ' DateString and TimeString use the fixed MM-dd-yyyy and HH:mm:ss forms, whatever the
@@ -73,8 +74,7 @@ Partial Friend Class frmMain
             ' The reply is a run of 8-hex-digit fields: five counters, lifetime seconds at 41, TX
             ' seconds at 49, turn-on count at 57, then six mode blocks of 16 digits each starting
             ' at 65. Convert.ToInt32 with base 16 returns a negative number for words from
-            ' 80000000 up, and throws on non-hex text; there is no Try here, so that reaches the
-            ' caller.
+            ' 80000000 up, and throws on non-hex text, which ends the read at BadUsage.
             TempString = Mid(partialEcho, 1, 8)
             lblNumofPTTs.Text = CStr(Convert.ToInt32(TempString, 16))
             lblNumofPTTs.Visible = True
@@ -357,12 +357,15 @@ Partial Friend Class frmMain
             End If
             lblTimesTurnOn.Visible = True
         End If
+        Exit Sub
+BadUsage:
+        MsgBox("Unable to read usage from repeater", MsgBoxStyle.Critical)
     End Sub
 
     Private Sub btnRadioUsage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRadioUsage.Click
         getRadioUsage()
 
-        ' This runs only if getRadioUsage returns normally.
+        ' getRadioUsage reports a reply it cannot read itself, so this runs either way.
         ResetStatusBar()
 
     End Sub
@@ -640,7 +643,7 @@ Partial Friend Class frmMain
 
                 End If
 
-                If e.KeyChar <> "" Then
+                If Not e.Handled Then
                     EEModelNum(1) = e.KeyChar
                     HexValue = (Hex(Asc(EEModelNum(1))))
                     Dim send As String = "*02" & formattedHexint(46, 4) & HexValue & CR
