@@ -48,7 +48,7 @@ Partial Friend Class frmMain
         ConnType = 1
         DisableMenusNoComm()
         ' This is set before StartThread because FindPorts runs on its own thread.
-        ' FoundUSBEventHandler, attached to that object, changes menus directly.
+        ' FoundUSBEventHandler, attached to that object, hands the menu changes to this thread.
         Control.CheckForIllegalCrossThreadCalls = False
         StartThread()
         ' A nonzero MinorRevision (the low 16 bits of Revision) marks a beta build in the title.
@@ -317,7 +317,7 @@ Partial Friend Class frmMain
         Thread.Start()
     End Sub
     Public Sub FoundUSBEventHandler()
-        EnableMenus_wComm()
+        BeginInvoke(New Action(AddressOf EnableMenus_wComm))
     End Sub
 
 
