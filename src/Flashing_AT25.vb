@@ -32,9 +32,8 @@ Module Flashing_AT25
         Dim pf As Integer
 
         fp = My.Computer.FileSystem.OpenTextFileReader(Filename)
-        ' The extension test is case-sensitive, so only names ending in upper-case SREC, HEX or
-        ' S19 are counted or sent.
-        If Microsoft.VisualBasic.Right(Filename, 4) = "SREC" Or Microsoft.VisualBasic.Right(Filename, 3) = "HEX" Or Microsoft.VisualBasic.Right(Filename, 3) = "S19" Then
+        ' Only names ending in SREC, HEX or S19, in either case, are counted or sent.
+        If UCase(Microsoft.VisualBasic.Right(Filename, 4)) = "SREC" Or UCase(Microsoft.VisualBasic.Right(Filename, 3)) = "HEX" Or UCase(Microsoft.VisualBasic.Right(Filename, 3)) = "S19" Then
             Do While fp.EndOfStream <> True
                 rec_asc = fp.ReadLine()
                 MaxLen = MaxLen + 1
@@ -51,9 +50,10 @@ Module Flashing_AT25
         frmMain.Refresh()
         Rec_count = 0
 
+        fp.Close()
         fp = My.Computer.FileSystem.OpenTextFileReader(Filename)
 
-        If Microsoft.VisualBasic.Right(Filename, 4) = "SREC" Or Microsoft.VisualBasic.Right(Filename, 3) = "HEX" Or Microsoft.VisualBasic.Right(Filename, 3) = "S19" Then
+        If UCase(Microsoft.VisualBasic.Right(Filename, 4)) = "SREC" Or UCase(Microsoft.VisualBasic.Right(Filename, 3)) = "HEX" Or UCase(Microsoft.VisualBasic.Right(Filename, 3)) = "S19" Then
             Do While fp.EndOfStream <> True
                 pf = Fix((Rec_count / MaxLen) * 100)
                 frmMain.ProgressBar.Value = pf
@@ -70,6 +70,7 @@ Module Flashing_AT25
                 Rec_count = Rec_count + 1
             Loop
         End If
+        fp.Close()
         frmMain.Cursor = Cursors.Default
         frmMain.ProgressBar.Visible = False
         frmMain.FrameStatus.SendToBack()
@@ -117,11 +118,11 @@ Module Flashing_AT25
 
         time1 = Timer
         ' Polls until count bytes have arrived or waittime seconds have passed, whichever comes
-        ' first.
+        ' first. Timer going back to 0 at midnight also ends the wait.
         Do
             BytesRead = frmMain.SerialPort1.BytesToRead
             numreported = Timer
-        Loop Until BytesRead >= count Or numreported > time1 + waittime
+        Loop Until BytesRead >= count Or numreported > time1 + waittime Or numreported < time1
 
         ' Read again after the wait, so more than count bytes may be taken.
         BytesRead = frmMain.SerialPort1.BytesToRead

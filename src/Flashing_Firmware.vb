@@ -54,6 +54,7 @@ Module Flashing_Firmware
                 lbounds = hex2numDbl(datapair) - 4  'remove two address bytes and checksum
                 datapair = UCase(Mid(strLine, 5, 6))
                 PflashAddress = hex2numDbl(datapair)
+                lrecord = PflashAddress
                 If PflashAddress = &H1FFFC Then PflashAddress = &H1FFFC
                 ' The count, address, data and checksum bytes must sum to &HFF modulo 256, and
                 ' adding 1 turns that into 0. Example: if all bytes before the checksum sum to
@@ -121,6 +122,7 @@ Module Flashing_Firmware
             End If
 skip_address:
         Loop
+        sr.Close()
         ' These run only if every record passed. The CRC patch must change Srec_image before it is
         ' written out and flashed.
         Replace_CRC32()
@@ -130,6 +132,7 @@ skip_address:
 Cleanup:
         Exit Sub
 ErrHandler:
+        If sr IsNot Nothing Then sr.Close()
         Exit Sub
 
     End Sub
@@ -889,8 +892,8 @@ ErrHandler:
     End Sub
 
     ''' <summary>
-    ''' Sends Out and busy-waits up to waittime seconds for count reply bytes; Echo gets the first
-    ''' count characters. With no reply, Echo stays empty, Rsp is not assigned and the port is reset
+    ''' Sends Out and busy-waits up to waittime seconds for count reply bytes; Echo gets up to the
+    ''' first count characters. With no reply, Echo stays empty, Rsp is not assigned and the port is reset
     ''' through SetSerialPort.
     ''' </summary>
     Public Sub SendFChar(ByVal Out As String, Optional ByVal count As Integer = 2, Optional ByVal waittime As Integer = 1, Optional ByRef Rsp As String = "", Optional ByRef badwrite As Boolean = True)
@@ -921,7 +924,7 @@ ErrHandler:
         Do
             bytecount = frmMain.SerialPort1.BytesToRead
             et = Timer
-        Loop Until bytecount >= count Or et > TimeOut + waittime
+        Loop Until bytecount >= count Or et > TimeOut + waittime Or et < TimeOut
         bytecount = frmMain.SerialPort1.BytesToRead
         ReDim InVal(bytecount)
 
@@ -930,7 +933,7 @@ ErrHandler:
             frmMain.SerialPort1.Read(InVal, 0, bytecount)
             Echo = Chr(InVal(0))
 
-            For ii = 1 To count - 1
+            For ii = 1 To If(bytecount < count, bytecount, count) - 1
                 Echo = Echo & Chr(InVal(ii))
             Next ii
 

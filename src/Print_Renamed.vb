@@ -527,6 +527,8 @@ Module Print_Renamed
         ' starts the next page at the first undrawn character.
         e.Graphics.MeasureString(Mid(PBox.Text, j + 1), aFont, New SizeF(PgWidth, PgHeight), StrForm, charsFitted, lineCount)
         e.Graphics.DrawString(Mid(PBox.Text, j + 1), aFont, Brushes.Black, rectPrintingArea, StrForm)
+        aFont.Dispose()
+        StrForm.Dispose()
 
         j = j + charsFitted
 

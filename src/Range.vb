@@ -54,8 +54,8 @@ Module Range
         If thisFieldType = PHONE_FIELD Or thisFieldType = TEXT_FIELD Then
             ' don't need any more processsing
         ElseIf Len(field.Text) < thisMinDigits Then ' can it be too small?
-            ' Fewer characters than the minimum's text, e.g. "99" against a minimum of "100",
-            ' fails before any numeric comparison. The field is then cleared.
+            ' Fewer characters than the minimum's whole digits, e.g. "99" against a minimum of
+            ' "100", fails before any numeric comparison. The field is then cleared.
             field.ForeColor = Color.Red
             MsgBox("Value must be between " & thisMin & " and " & thisMax, MsgBoxStyle.Exclamation, "Out of Range!")
             field.ForeColor = Color.Black
@@ -112,6 +112,7 @@ Module Range
     ''' cleared.
     ''' </summary>
     Public Function CompareMinMax(ByRef field As TextBox) As Boolean
+        On Error GoTo doError
         ParseFieldMinMax(field.Tag)
         ' Empty text is checked as 0, so a field with a minimum above 0 fails when left blank.
         If field.Text = "" Then field.Text = "0"
@@ -136,6 +137,12 @@ Module Range
         Else
             CompareMinMax = True
         End If
+        Exit Function
+' Reached when CDbl cannot convert the text, for example "1..2". The field text is kept and the
+' result is False.
+doError:
+        MsgBox("Error in data." & field.Text, MsgBoxStyle.OkOnly, "Form System Error")
+        CompareMinMax = False
     End Function
 
     Public Function CompareMinMax(ByRef field As RichTextBox) As Boolean
@@ -222,8 +229,9 @@ doError:
                     thisMax = CDbl(minmax)
                 Else
                     thisMin = CDbl(minmax)
-                    ' Counts every character of the minimum, so "-5" gives 2.
-                    thisMinDigits = Len(minmax)
+                    ' Counts the whole digits of a positive minimum, so "100" gives 3, "0.5" gives
+                    ' 1 and "-5" gives 0; any shorter entry is below the minimum.
+                    thisMinDigits = IIf(thisMin > 0, Len(CStr(Fix(thisMin))), 0)
                 End If
                 minmax = ""
                 foundMin = True
@@ -253,7 +261,7 @@ doError:
                     thisMax = CDbl(minmax)
                 Else
                     thisMin = CDbl(minmax)
-                    thisMinDigits = Len(minmax)
+                    thisMinDigits = IIf(thisMin > 0, Len(CStr(Fix(thisMin))), 0)
                 End If
                 minmax = ""
                 foundMin = True
@@ -323,10 +331,11 @@ doError:
             tlen = 8
         End If
         fString = inFreq
-        ' Only 3-character input gets a point, and tlen is not increased. "146" therefore becomes
-        ' "146.00000", which is 9 characters.
+        ' Only 3-character input gets a point, which counts toward the 8, so "146" becomes
+        ' "146.0000".
         If tlen = 3 Then
             fString = fString & "."
+            tlen = tlen + 1
         End If
         fString = fString & New String("0"c, 8 - tlen)
         PadFreqField = fString
