@@ -893,8 +893,8 @@ ErrHandler:
 
     ''' <summary>
     ''' Sends Out and busy-waits up to waittime seconds for count reply bytes; Echo gets up to the
-    ''' first count characters. With no reply, Echo stays empty, Rsp is not assigned and the port is reset
-    ''' through SetSerialPort.
+    ''' first count characters. With no reply, Echo stays empty, Rsp is not assigned and the port
+    ''' is reset through SetSerialPort.
     ''' </summary>
     Public Sub SendFChar(ByVal Out As String, Optional ByVal count As Integer = 2, Optional ByVal waittime As Integer = 1, Optional ByRef Rsp As String = "", Optional ByRef badwrite As Boolean = True)
 
