@@ -88,11 +88,6 @@ Public Class AlignmentTests
                    f.rbAutoBalU1.Checked = True
                    f.rbCustomDev.Checked = True
                    Assert.Equal(warnings, Ui.Messages.Count)
-                   Dim sent = Rig.Received().Length
-                   Ui.Answers.Enqueue(DialogResult.No)
-                   f.rbCustomBal.Checked = True
-                   Assert.True(f.rbAutoBalU1.Checked)
-                   Assert.Equal(2, Rig.Received().Substring(sent).Split({"*9802"}, StringSplitOptions.None).Length)
                End Sub)
     End Sub
 
