@@ -23,12 +23,13 @@ Public Class FileTests
         f.tsmOpenFile.PerformClick()
     End Sub
 
-    ''' <summary>Saves through File > Save under a new name and returns the file's bytes.</summary>
-    Private Shared Function Save(ByVal f As frmMain) As Byte()
+    ''' <summary>Saves through File > Save under a new name, given without its extension, and
+    ''' returns the file's path.</summary>
+    Private Shared Function Save(ByVal f As frmMain) As String
         Dim name = IO.Path.Combine(Rig.Folder, "saved" & Guid.NewGuid().ToString("N"))
         Ui.OnDialog = Sub(d) Ui.Choose(d, name)
         f.tsmSaveFile.PerformClick()
-        Return File.ReadAllBytes(name & ".rdf")
+        Return name & ".rdf"
     End Function
 
     <Fact>
@@ -46,10 +47,10 @@ Public Class FileTests
 
                    ' A file with another ID is refused and leaves what would be saved as it was.
                    Ui.Messages.Clear()
-                   Dim before = Save(f)
+                   Dim before = File.ReadAllBytes(Save(f))
                    Open(f, Saved("RRCP3", Enumerable.Repeat(CByte(&HFF), 240).ToArray()))
                    Assert.Contains("Error reading data file...", Ui.Messages.Single())
-                   Assert.Equal(before, Save(f))
+                   Assert.Equal(before, File.ReadAllBytes(Save(f)))
 
                    ' A short file loads, its missing bytes read as zero.
                    Open(f, Saved("RRCP5", RadioDataTests.Image().Take(150).ToArray()))
@@ -74,10 +75,8 @@ Public Class FileTests
                    If Not f.Visible Then f.Show()
                    Open(f, Saved("RRCP5", RadioDataTests.Image().Take(240).ToArray()))
                    f.rtbCustID.Text = "SAVED OWNER"
-                   Dim name = IO.Path.Combine(Rig.Folder, "saved" & Guid.NewGuid().ToString("N"))
-                   Ui.OnDialog = Sub(d) Ui.Choose(d, name)
-                   f.tsmSaveFile.PerformClick()
-                   Dim bytes = File.ReadAllBytes(name & ".rdf")
+                   Dim savedFile = Save(f)
+                   Dim bytes = File.ReadAllBytes(savedFile)
                    Assert.Equal(288, bytes.Length)
                    Assert.Equal("RRCP5     ", Encoding.ASCII.GetString(bytes, 0, 10))
                    Assert.Equal("PRINERIO-465-DMR  ", Encoding.ASCII.GetString(bytes, 11, 18))
@@ -86,7 +85,7 @@ Public Class FileTests
                    Assert.Equal("465012500", Encoding.ASCII.GetString(bytes, 48 + stChannel0_u8TxFreq, 9))
 
                    f.rtbCustID.Text = ""
-                   Open(f, name & ".rdf")
+                   Open(f, savedFile)
                    Assert.Equal("SAVED OWNER", f.rtbCustID.Text)
                    Assert.Equal("465.012500", f.rtbTxFreq.Text)
 
