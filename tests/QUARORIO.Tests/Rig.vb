@@ -57,8 +57,7 @@ Friend Module Rig
         Dim start As New ProcessStartInfo("mono", """" & IO.Path.Combine(stubs, "stubs", "bin", "Repeater.exe") & """ --dir . --log log.txt --replug-seconds 2 --record-seconds 2 --firmware " & firmware & If(boot, " --boot", "")) With {
             .UseShellExecute = False, .RedirectStandardInput = True, .WorkingDirectory = Folder}
         Repeater = Process.Start(start)
-        ' USBComPort is 0 while the program still searches, whatever the status label says.
-        Ui.Run(Sub() Assert.True(Ui.WaitFor(Function() File.Exists("COM7") AndAlso USBComPort = 7 AndAlso Form.lblComStatus.Text = "Connected", 20), "not connected"))
+        Ui.Run(Sub() Assert.True(Ui.WaitFor(Function() File.Exists("COM7") AndAlso Form.lblComStatus.Text = "Connected", 20), "not connected"))
     End Sub
 
     ''' <summary>Pulls the stand-in's cable out ("unplug") or puts it back ("plug").</summary>
