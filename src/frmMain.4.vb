@@ -32,9 +32,10 @@ Partial Friend Class frmMain
                                        "again, the repeater must be read.", MsgBoxStyle.OkOnly, "Repeater Disconnected")
                             End If
 
-                            StartThread()
-                            ' USBComPort is reset only after StartThread has been called.
+                            ' USBComPort is reset before StartThread, so the search it starts is the last
+                            ' to set it; reset after, it could wipe a port already found.
                             USBComPort = 0 'Not (AutoFnd Mode)
+                            StartThread()
 
                             ' The port may already be closed or gone, so any error from Close is
                             ' ignored.
