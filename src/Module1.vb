@@ -10,9 +10,9 @@ Module Module1
     End Structure
 
     Public Structure RECT
-        Dim Left_Renamed As Integer
+        Dim Left As Integer
         Dim Top As Integer
-        Dim Right_Renamed As Integer
+        Dim Right As Integer
         Dim Bottom As Integer
     End Structure
 

@@ -1,6 +1,6 @@
 Imports System.Drawing.Printing
 
-Module Print_Renamed
+Module Print
     Const SEC As String = " sec."
     Const MILSEC As String = " msec."
     Const HRS As String = " hrs."
