@@ -138,7 +138,7 @@ ErrHandler:
     End Sub
     Public Sub Replace_CRC32()
         Dim i As Integer
-        Dim clength, b1, b2, b3, b4, x1, x2, x3, x4, x5, x6, x7, x8, x9 As Long
+        Dim clength, x1, x2, x4, x5, x6, x7 As Long
         Dim ByteW8 As Byte
         Dim tempFilename As String
         Dim j As Integer
@@ -298,7 +298,7 @@ ErrHandler:
         GoTo Cleanup
     End Sub
     Public Sub CalcSrec_imageCrc32()
-        Dim ii, ixor, byte1, crc32lookup As Long
+        Dim ii, ixor, byte1 As Long
 
         crc32Result = &HFFFFFFFF
 
@@ -324,7 +324,7 @@ ErrHandler:
     ''' module field.
     ''' </summary>
     Public Sub Calc_Crc32(ByVal Start As Long, ByVal LastRecord As Long)
-        Dim ii, ixor, byte1, crc32lookup As Long
+        Dim ii, ixor, byte1 As Long
 
         crc32Result = &HFFFFFFFF
 
@@ -441,9 +441,7 @@ ErrHandler:
     Public Sub ProcessFlash()
         Dim DataCheck As String
         Dim lbyte, lrecord, clkSum, i, srec_length As Integer
-        Dim ApacketHex, ApacketText, AFRecord, AFirstRecord, Aframe As String
-        Dim MyWriteThread As System.Threading.Thread
-        Dim outputString, check_all_FF As String
+        Dim ApacketHex, ApacketText As String
         Dim OutFilename As String
 
 
@@ -549,13 +547,12 @@ ErrHandler:
     Public Sub test_erase_command()
         Dim packet_array As Byte()
         Dim packet_text As String
-        Dim BeginTime, EndTime As Double
         ReDim packet_array(14)
         PflashAddress = &HA000
 
         packet_text = Right("00000000" & Hex(PflashAddress), 8)
 
-        Dim Byte1, Byte2, Byte3, aa, bb, cc As String
+        Dim Byte1, Byte2, Byte3 As String
         Byte1 = Mid(packet_text, 1, 2)          'A1
         Byte2 = Mid(packet_text, 3, 2)          'A2
         Byte3 = Mid(packet_text, 5, 2)          'A3
@@ -597,13 +594,12 @@ ErrHandler:
     Public Function erase_last_sector() As Boolean
         Dim packet_array As Byte()
         Dim packet_text As String
-        Dim BeginTime, EndTime As Double
         ReDim packet_array(14)
         PflashAddress = &H1FC00
 
         packet_text = Right("00000000" & Hex(PflashAddress), 8)
 
-        Dim Byte1, Byte2, Byte3, aa, bb, cc As String
+        Dim Byte1, Byte2, Byte3 As String
         Byte1 = Mid(packet_text, 1, 2)          'A1
         Byte2 = Mid(packet_text, 3, 2)          'A2
         Byte3 = Mid(packet_text, 5, 2)          'A3
@@ -649,14 +645,11 @@ ErrHandler:
 
     Public Sub Flash_it()
 
-        Dim i, EndTime, PflashAddress, srec_length, SectorAddress As Integer
+        Dim i, PflashAddress, srec_length, SectorAddress As Integer
         Dim ApacketHex, ApacketText As String
         Dim AFirstRecord, Aframe, Byte1, Byte2, Byte3 As String
-        Dim ByteOut, ByteHole, ErrCount, pixcnt, ibytenumber, Ichecksum, progress As Integer
+        Dim ErrCount, pixcnt, ibytenumber, progress As Integer
         Dim packet_array As Byte()
-        Dim packet_text As String
-        Dim wDog As String
-        Dim Dup_eligible As Boolean
         Dim Func_start, BeginTime As Double
 
         ReDim packet_array(2056)

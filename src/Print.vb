@@ -94,9 +94,7 @@ Module Print
         Dim PgHeight As Int32
         Dim PgWidth As Int32
         Dim leftMargin As Int32
-        Dim rightMargin As Int32
         Dim topMargin As Int32
-        Dim bottomMargin As Int32
 
         Dim pgsettings As System.Drawing.Printing.PageSettings
 
@@ -483,21 +481,17 @@ Module Print
     ''' text remains.
     ''' </summary>
     Public Sub pdoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim lineheight As Double
         Dim StrForm As StringFormat
         ' A fixed-width font is required because columns are aligned by padding with spaces.
         Dim aFont As Font = New Font("Courier New", 8)
 
         Dim lineCount As Int32
         Dim charsFitted As Int32
-        Dim charsPerLine As Int32
         Dim linesPerPage As Int32
         Dim PgHeight As Int32
         Dim PgWidth As Int32
         Dim leftMargin As Int32
-        Dim rightMargin As Int32
         Dim topMargin As Int32
-        Dim bottomMargin As Int32
 
         Dim pgsettings As System.Drawing.Printing.PageSettings
 

@@ -24,11 +24,10 @@ Module Range
     ''' </summary>
     Public Sub RangeCheck(ByRef field As TextBox)
         ' all processing is done with strings
-        Dim strHold, ch As String
+        Dim strHold As String
         Dim x As Short
         Dim tbyte As Byte
         Dim strArray As String
-        Dim clean As Boolean
         If field.Text = "" Then Exit Sub
         strArray = field.Text
         ' Min/max must be parsed before the loop because goodKey reads thisMin to decide whether a
@@ -71,11 +70,10 @@ Module Range
     ''' </summary>
     Public Sub RangeCheck(ByRef field As RichTextBox)
         ' all processing is done with strings
-        Dim strHold, ch As String
+        Dim strHold As String
         Dim x As Short
         Dim tbyte As Byte
         Dim strArray As String
-        Dim clean As Boolean
         If field.Text = "" Then Exit Sub
         strArray = field.Text
         ParseFieldMinMax(CStr(field.Tag))

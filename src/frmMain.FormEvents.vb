@@ -5,7 +5,6 @@ Imports QUARORIO.Comm
 Imports System.Threading
 Imports System.Management
 Imports System.Math
-Imports RichDeviceAlignment
 Imports System.Xml.Serialization
 Imports System.IO
 Imports System.IO.Ports

@@ -1,5 +1,3 @@
-Imports QUARORIO.Types.RadioData
-
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 

@@ -3,7 +3,6 @@ Imports System.IO
 Imports System.Runtime.InteropServices
 Imports System.IO.Ports
 Imports System.Threading
-Imports QUARORIO.DMR_Properties
 Imports System.Runtime.CompilerServices
 Imports Microsoft.VisualBasic.ApplicationServices
 Imports Microsoft.Win32
