@@ -109,7 +109,7 @@ CorruptRadio:
         frmMain.ProgressBar.Value = 100
 
         Sleep(300)
-        SendChar("*07", 26, 500, Echo)
+        SendChar(cmd_Get_Model, 26, 500, Echo)
         tempNum = Len(Echo)
         ' Replies of 17 characters or fewer mean no model; the first 6 characters are dropped
         ' before matching.
@@ -123,7 +123,7 @@ CorruptRadio:
                 frmMain.UpdateStatusBarText("PRINERIO-465DMR Unrecognized.")
                 Name = "Unrecognized"
             End If
-            SendChar("*06" & Chr(13), 33, 500, Echo) 'software version
+            SendChar(cmd_Get_FirmwareVers & Chr(13), 33, 500, Echo) 'software version
             ' The version is the 5 characters from "44.", e.g. "44.12" gives Rev 44.12. A reply
             ' without "44." leaves it empty.
             If InStr(Echo, "44.") Then VerStr = Mid(Echo, InStr(Echo, "44."), 5)
@@ -158,7 +158,7 @@ CorruptRadio:
             Exit Function
         End If
 
-        SendChar("*07", 26, 500, Echo)
+        SendChar(cmd_Get_Model, 26, 500, Echo)
         If Len(Echo) > 17 Then
             Echo = Microsoft.VisualBasic.Right(Echo, Len(Echo) - 6)
             If InStr(Echo, "PRINERIO-465DMR") Then

@@ -566,7 +566,7 @@ ErrHandler:
         packet_array(6) = CByte(Asc(Mid(packet_text, 6, 1)))            'Add A3
 
         Dim OutX As String
-        OutX = "3" & Left(packet_text, 6)
+        OutX = COMMAND_ERASE_PMwCRC32 & Left(packet_text, 6)
 
 
         '<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<< Calculating the CRC starting here >>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>
@@ -615,7 +615,7 @@ ErrHandler:
         Dim OutX As String
         ' Only the top 6 of 8 hex digits are sent, so the low address byte is dropped. Example:
         ' &H1FC00 gives "0001FC00" and the frame "30001FC" plus CRC.
-        OutX = "3" & Left(packet_text, 6)
+        OutX = COMMAND_ERASE_PMwCRC32 & Left(packet_text, 6)
 
 
         '<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<< Calculating the CRC starting here >>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>
@@ -661,7 +661,7 @@ ErrHandler:
         ' After *77, wait up to 200 s for Connected to go False, pause 2 s, then wait up to 100 s
         ' for it to return True. Timer counts seconds.
         If InBoot = False Then
-            Comm.SendCommandToRadio("*77", 3, Comm.Echo, 5000)
+            Comm.SendCommandToRadio(cmd_Set_GoToBoot, 3, Comm.Echo, 5000)
             Func_start = Timer
             Do Until Connected = False Or BeginTime > Func_start + 200
                 Application.DoEvents()
@@ -758,7 +758,7 @@ Flash_it_continue:
 
                     ' Write frame: "2", 6 address digits, 2048 data characters and 8 CRC digits,
                     ' 2063 characters in all.
-                    Aframe = "2" & Left(ApacketHex, 6) & ApacketText
+                    Aframe = COMMAND_WRITE_PMwCRC32 & Left(ApacketHex, 6) & ApacketText
 
                     r_uinteger = &HFFFFFFFFUI    'clear reg
 
@@ -789,7 +789,7 @@ Flash_it_continue:
                     packet_array(5) = CByte(Asc(Mid(ApacketHex, 5, 1)))         'Add A3  `
                     packet_array(6) = CByte(Asc(Mid(ApacketHex, 6, 1)))         'Add A3
 
-                    Aframe = "3" & Left(ApacketHex, 6)
+                    Aframe = COMMAND_ERASE_PMwCRC32 & Left(ApacketHex, 6)
 
 
                     '<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<< Calculating the CRC starting here >>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>

@@ -19,7 +19,7 @@ Partial Friend Class frmMain
             ' Setting HScrollBar.Value outside Minimum to Maximum throws, so this must stay after
             ' the CompareMinMax check.
             hsADEVL1.Value = RadioData.FreqInfo.AutoDevLow
-            I = "*27" + formattedHexint(CInt(sender.Text), 2)
+            I = cmd_Set_Tx_auto_low_deviation + formattedHexint(CInt(sender.Text), 2)
             Call SendCommandToRadio(I, 12, Echo, 5000)
             ' Mid is 1-based, so this takes reply characters 11 and 12. A shorter reply yields a
             ' shorter or empty string.
@@ -51,7 +51,7 @@ Partial Friend Class frmMain
         If CompareMinMax(sender) = True Then
             RadioData.FreqInfo.AutoDevHigh = CInt(Val(sender.Text))
             hsADEVH1.Value = RadioData.FreqInfo.AutoDevHigh
-            I = "*29" + formattedHexint(CInt(sender.Text), 2)
+            I = cmd_Set_Tx_auto_high_deviation + formattedHexint(CInt(sender.Text), 2)
             Call SendCommandToRadio(I, 12, Echo, 5000)
             Parameter = hex2numDbl(Mid(Echo, 11, 2))
             rtbDev.Text = CStr(Parameter)
@@ -81,7 +81,7 @@ Partial Friend Class frmMain
             OldValue = sender.text
             RadioData.FeaturesAndOptions.MorseCodeTrim = Parameter
             hsMorseCodeTrim.Value = CInt(Val(sender.Text))
-            I = "*18" + formattedHexint(CInt(RadioData.FeaturesAndOptions.MorseCodeTrim), 2)
+            I = cmd_Set_CWid_trim + formattedHexint(CInt(RadioData.FeaturesAndOptions.MorseCodeTrim), 2)
             Call SendCommandToRadio(I, 12, Echo, 5000)
             Response = True
         Else
@@ -105,7 +105,7 @@ Partial Friend Class frmMain
             ' keep the raw entry. For example, -5 is stored and sent as 123.
             RadioData.FeaturesAndOptions.IFTrim = Parameter + 128
             hsIFtrim.Value = CInt(Val(sender.Text))
-            I = "*71" + formattedHexint(CInt(RadioData.FeaturesAndOptions.IFTrim), 2)
+            I = cmd_Set_2LO_trim + formattedHexint(CInt(RadioData.FeaturesAndOptions.IFTrim), 2)
             Call SendCommandToRadio(I, 12, Echo, 5000)
             Response = True
         Else
@@ -132,7 +132,7 @@ Partial Friend Class frmMain
             ' Normal and low power share lblSUM_TxPower, so it shows whichever was accepted last.
             lblSUM_TxPower.Text = rtbLowPwrTblPot.Text
             Me.Cursor = Cursors.WaitCursor
-            I = "*47" + formattedHexint(rtbLowPwrTblPot.Text, 2)
+            I = cmd_Set_Low_Pwr_Pot + formattedHexint(rtbLowPwrTblPot.Text, 2)
             Call SendCommandToRadio(I, 12, Echo, 5000)
             Response = True
             Me.Cursor = Cursors.Default
@@ -159,7 +159,7 @@ Partial Friend Class frmMain
             sender.SelectionAlignment = HorizontalAlignment.Center
             lblSUM_TxPower.Text = sender.Text
             Me.Cursor = Cursors.WaitCursor
-            I = "*46" + formattedHexint(CInt(sender.Text), 2)
+            I = cmd_Set_Pwr_Pot + formattedHexint(CInt(sender.Text), 2)
             Call SendCommandToRadio(I, 12, Echo, 5000)
             Me.Cursor = Cursors.Default
             Response = True

@@ -36,7 +36,7 @@ Partial Class frmMain
 
 
             'Enter Alignment Mode 
-            sTemp = "*9805"
+            sTemp = cmd_Set_protocol_mode & prot_5_test_sine_wave
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
             ' This keeps the mode selector in line with the *9805 command just sent.
@@ -50,7 +50,7 @@ Partial Class frmMain
                 CustomDev = CustomDev - 32768
             End If
 
-            sTemp = "*20" & formattedHexint(CustomDev, 2)
+            sTemp = cmd_Set_Tx_deviation & formattedHexint(CustomDev, 2)
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
             Sleep(100)
@@ -60,7 +60,7 @@ Partial Class frmMain
                 customBal = customBal - 32768
             End If
 
-            sTemp = "*19" & formattedHexint(customBal, 2)
+            sTemp = cmd_Set_Tx_balance & formattedHexint(customBal, 2)
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
 
@@ -89,7 +89,7 @@ Partial Class frmMain
 
             Sleep(300)
 
-            sTemp = "*9806" 'Enter Alignment Mode Carrier Mode
+            sTemp = cmd_Set_protocol_mode & prot_6_flat_line 'Enter Alignment Mode Carrier Mode
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
 
@@ -120,7 +120,7 @@ Partial Class frmMain
 
             Sleep(300)
 
-            sTemp = "*9806" 'Enter Alignment Mode Carrier Mode
+            sTemp = cmd_Set_protocol_mode & prot_6_flat_line 'Enter Alignment Mode Carrier Mode
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
 
@@ -148,7 +148,7 @@ Partial Class frmMain
             Dim sTemp As String
             Dim iTempCmpLen As Short
 
-            sTemp = "*9805" 'Enter Sine Wave Mode
+            sTemp = cmd_Set_protocol_mode & prot_5_test_sine_wave 'Enter Sine Wave Mode
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
             rbSINE_GEN.Checked = True
@@ -163,7 +163,7 @@ Partial Class frmMain
             ' Channel 5 steps send the stored high values and pass 2 to SetAlignFreqDisp. Channel
             ' 4 steps send the low values and pass 3.
             Dim Ch2ADEV As Integer = Types.RadioData.FreqInfo.AutoDevHigh
-            sTemp = "*29" & formattedHexint(Ch2ADEV, 2)
+            sTemp = cmd_Set_Tx_auto_high_deviation & formattedHexint(Ch2ADEV, 2)
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
             SetAlignFreqDisp(2)
@@ -200,7 +200,7 @@ Partial Class frmMain
             Dim sTemp As String
             Dim iTempCmpLen As Short
 
-            sTemp = "*9802"
+            sTemp = cmd_Set_protocol_mode & prot_2_300HzModSetup
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
             rb300HzModSetup.Checked = True
@@ -212,7 +212,7 @@ Partial Class frmMain
             System.Threading.Thread.Sleep(300)
 
             Dim AutoBalHigh As Integer = Types.RadioData.FreqInfo.AutoBalHigh
-            sTemp = "*26" & formattedHexint(AutoBalHigh, 2)
+            sTemp = cmd_Set_Tx_auto_high_balance & formattedHexint(AutoBalHigh, 2)
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
 
@@ -242,7 +242,7 @@ Partial Class frmMain
             Dim sTemp As String
             Dim iTempCmpLen As Short
 
-            sTemp = "*9805"
+            sTemp = cmd_Set_protocol_mode & prot_5_test_sine_wave
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
 
@@ -255,7 +255,7 @@ Partial Class frmMain
             System.Threading.Thread.Sleep(300)
 
             Dim AutoDevLow As Integer = Types.RadioData.FreqInfo.AutoDevLow
-            sTemp = "*27" & formattedHexint(AutoDevLow, 2)
+            sTemp = cmd_Set_Tx_auto_low_deviation & formattedHexint(AutoDevLow, 2)
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
 
@@ -281,7 +281,7 @@ Partial Class frmMain
             Dim sTemp As String
             Dim iTempCmpLen As Short
 
-            sTemp = "*9802"
+            sTemp = cmd_Set_protocol_mode & prot_2_300HzModSetup
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
 
@@ -294,7 +294,7 @@ Partial Class frmMain
             System.Threading.Thread.Sleep(300)
 
             Dim AutoBalLow As Integer = Types.RadioData.FreqInfo.AutoBalLow
-            sTemp = "*24" & formattedHexint(AutoBalLow, 2)
+            sTemp = cmd_Set_Tx_auto_low_balance & formattedHexint(AutoBalLow, 2)
             iTempCmpLen = 12
             SendCommandToRadio(sTemp, iTempCmpLen, Echo, 5000)
 

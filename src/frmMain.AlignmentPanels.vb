@@ -31,7 +31,7 @@ Partial Friend Class frmMain
 
         If Connected Then
             ' The Morse ID command is sent with a 5000 timeout; its result is not checked here.
-            If Comm.SendCommandToRadio("*78", 12, Echo, 5000) Then
+            If Comm.SendCommandToRadio(cmd_Send_Morse_Code, 12, Echo, 5000) Then
             End If
         Else
             MsgBox("Repeater is not ""Connected"".", , "No Repeater")
@@ -86,7 +86,7 @@ Partial Friend Class frmMain
                     If TxOrRx = -1 Then
                         RadioData.FreqInfo.TXFreq = (Val(CurText.Text) * 1000000.0).ToString
                         temp = (Val(CurText.Text) * 1000000.0).ToString
-                        If Comm.SendCommandToRadio(("*21" & temp), 28, Echo, 5000) Then
+                        If Comm.SendCommandToRadio((cmd_Report_Tx_balance & temp), 28, Echo, 5000) Then
                         End If
                         ' The reply to the frequency command holds this channel's stored balance
                         ' as two hex characters starting at position 25; Mod 256 keeps the low
@@ -98,7 +98,7 @@ Partial Friend Class frmMain
                         hsCustBal.Value = RadioData.FreqInfo.Ch0Bal Mod 256
 
                         Sleep(50)
-                        If Comm.SendCommandToRadio(("*22" & temp), 28, Echo, 5000) Then
+                        If Comm.SendCommandToRadio((cmd_Report_Tx_deviation & temp), 28, Echo, 5000) Then
                         End If
                         RadioData.FreqInfo.Ch0Dev = hex2numDbl(Mid(Echo, 25, 2))
                         rtbDev.Text = (RadioData.FreqInfo.Ch0Dev Mod 256).ToString
@@ -382,7 +382,7 @@ Partial Friend Class frmMain
 
             If pnlFreqAlign.Visible = True Then
                 'Let the user control the radio for these items
-                If Comm.SendCommandToRadio("*9806", 12, Echo, 5000) Then
+                If Comm.SendCommandToRadio(cmd_Set_protocol_mode & prot_6_flat_line, 12, Echo, 5000) Then
                 End If
                 Sleep(100)
                 rbTXCarrierMode.Checked = True
@@ -392,12 +392,12 @@ Partial Friend Class frmMain
                 If rbAutoBalU1.Checked = True Or rbAutoBalL1.Checked = True Or rbCustomBal.Checked = True Then
                     ' Balance options use *9802 with the 300 Hz tone option; deviation options use
                     ' *9805 with the sine generator option.
-                    If Comm.SendCommandToRadio("*9802", 12, Echo, 5000) Then
+                    If Comm.SendCommandToRadio(cmd_Set_protocol_mode & prot_2_300HzModSetup, 12, Echo, 5000) Then
                     End If
                     rb300HzModSetup.Checked = True
                     Sleep(100)
                 ElseIf rbAutoDevU1.Checked = True Or rbAutoDevL1.Checked = True Or rbCustomDev.Checked = True Then
-                    If Comm.SendCommandToRadio("*9805", 12, Echo, 5000) Then
+                    If Comm.SendCommandToRadio(cmd_Set_protocol_mode & prot_5_test_sine_wave, 12, Echo, 5000) Then
                     End If
                     rbSINE_GEN.Checked = True
                     Sleep(100)
@@ -429,7 +429,7 @@ Partial Friend Class frmMain
         Me.Cursor = Cursors.WaitCursor ' Display the waiting cursor
         ' The high power level goes out with *46, the low power level with *47, both as two
         ' characters built from the text box value.
-        Dim cmd As String = "*46" & formattedHexint(rtbPwrTblPot.Text, 2)
+        Dim cmd As String = cmd_Set_Pwr_Pot & formattedHexint(rtbPwrTblPot.Text, 2)
         If Comm.SendCommandToRadio(cmd, 12, Echo, 5000) Then
         End If
         Me.Cursor = Cursors.Default ' Display the normal cursor
@@ -442,7 +442,7 @@ Partial Friend Class frmMain
         rtbLowPwrTblPot.SelectionAlignment = HorizontalAlignment.Center
         lblSUM_LowTxPower.Text = RadioData.FeaturesAndOptions.Low_TX_Power.ToString
         Me.Cursor = Cursors.WaitCursor ' Display the waiting cursor
-        Dim cmd As String = "*47" & formattedHexint(rtbLowPwrTblPot.Text, 2)
+        Dim cmd As String = cmd_Set_Low_Pwr_Pot & formattedHexint(rtbLowPwrTblPot.Text, 2)
         If Comm.SendCommandToRadio(cmd, 12, Echo, 5000) Then
         End If
         Me.Cursor = Cursors.Default ' Display the normal cursor
@@ -458,7 +458,7 @@ Partial Friend Class frmMain
         RadioData.FreqInfo.Ch0Dev = e.NewValue
         rtbDev.SelectionAlignment = HorizontalAlignment.Center
         Me.Cursor = Cursors.WaitCursor ' Display the waiting cursor
-        Dim cmd As String = "*20" & formattedHexint(rtbDev.Text, 2)
+        Dim cmd As String = cmd_Set_Tx_deviation & formattedHexint(rtbDev.Text, 2)
 
         If Comm.SendCommandToRadio(cmd, 12, Echo, 5000) Then
         End If
@@ -478,7 +478,7 @@ Partial Friend Class frmMain
         RadioData.FreqInfo.Ch0Bal = e.NewValue
         rtbMODBAL.SelectionAlignment = HorizontalAlignment.Center
         Me.Cursor = Cursors.WaitCursor ' Display the waiting cursor
-        Dim cmd As String = "*19" & formattedHexint(rtbMODBAL.Text, 2)
+        Dim cmd As String = cmd_Set_Tx_balance & formattedHexint(rtbMODBAL.Text, 2)
 
         If Comm.SendCommandToRadio(cmd, 12, Echo, 5000) Then
         End If
@@ -496,7 +496,7 @@ Partial Friend Class frmMain
         RadioData.FeaturesAndOptions.IFTrim = e.NewValue + 128
         rtbIF_trim.SelectionAlignment = HorizontalAlignment.Center
         Me.Cursor = Cursors.WaitCursor ' Display the waiting cursor
-        Dim cmd As String = "*71" & formattedHexint(rtbIF_trim.Text + 128, 2)
+        Dim cmd As String = cmd_Set_2LO_trim & formattedHexint(rtbIF_trim.Text + 128, 2)
         If Comm.SendCommandToRadio(cmd, 12, Echo, 5000) Then
         End If
         Me.Cursor = Cursors.Default ' Display the normal cursor
@@ -532,7 +532,7 @@ Partial Friend Class frmMain
             If Comm.SendCommandToRadio("*1700", 12, Echo, 5000) Then
             End If
             Thread.Sleep(300)
-            If Comm.SendCommandToRadio("*9802", 12, Echo, 5000) Then
+            If Comm.SendCommandToRadio(cmd_Set_protocol_mode & prot_2_300HzModSetup, 12, Echo, 5000) Then
             End If
             rb300HzModSetup.Checked = True
             Sleep(100)
@@ -541,7 +541,7 @@ Partial Friend Class frmMain
             If temp >= 32768 Then
                 temp = temp - 32768
             End If
-            cmd = "*20" & formattedHexint(temp, 2)
+            cmd = cmd_Set_Tx_deviation & formattedHexint(temp, 2)
             If Comm.SendCommandToRadio(cmd, 12, Echo, 5000) Then
             End If
             Sleep(100)
@@ -551,7 +551,7 @@ Partial Friend Class frmMain
             End If
 
 
-            cmd = "*19" & formattedHexint(temp, 2)
+            cmd = cmd_Set_Tx_balance & formattedHexint(temp, 2)
             If Comm.SendCommandToRadio(cmd, 12, Echo, 5000) Then
             End If
             Me.Cursor = Cursors.Default ' Display the normal cursor

@@ -53,7 +53,7 @@ Partial Friend Class frmMain
         ' Adding 128 sends the signed trim as one unsigned byte: -128..127 maps to 00..FF. For
         ' example, a trim of -5 becomes 123 and the command is "*157B".
         LocalUnit = formattedHexint(CInt(Val(rtbRXFreqTrim.Text) + 128), 2)
-        CommandLine = "*15" & LocalUnit
+        CommandLine = cmd_Set_Rx_trim & LocalUnit
 
         Sent = 12   'RxTrim
 
@@ -87,7 +87,7 @@ Partial Friend Class frmMain
         End If
 
         LocalUnit = formattedHexint(CInt(Val(rtbTXFreqTrim.Text) + 128), 2)
-        CommandLine = "*16" & LocalUnit
+        CommandLine = cmd_Set_Tx_trim & LocalUnit
 
         Sent = 12   'TxTrim
 
@@ -111,7 +111,7 @@ Partial Friend Class frmMain
 
         ' Unlike the frequency trims, the balance and deviation values are sent with no +128
         ' offset.
-        Dim CommandLine As String = "*26" + formattedHexint(CInt(rtbABALH.Text), 2)
+        Dim CommandLine As String = cmd_Set_Tx_auto_high_balance + formattedHexint(CInt(rtbABALH.Text), 2)
         SendCommandToRadio(CommandLine, 12, Echo, 5000)
         ' The radio's resulting value is read as two hex characters at positions 11 and 12 of the
         ' echo.
@@ -140,7 +140,7 @@ Partial Friend Class frmMain
 
         Cursor = Cursors.WaitCursor
 
-        Dim CommandLine As String = "*24" + formattedHexint(CInt(rtbABALL1.Text), 2)
+        Dim CommandLine As String = cmd_Set_Tx_auto_low_balance + formattedHexint(CInt(rtbABALL1.Text), 2)
         SendCommandToRadio(CommandLine, 12, Echo, 5000)
         Dim Rcvd As Integer = hex2numDbl(Mid(Echo, 11, 2))
 
@@ -168,7 +168,7 @@ Partial Friend Class frmMain
 
         Cursor = Cursors.WaitCursor
 
-        Dim CommandLine As String = "*27" + formattedHexint(CInt(rtbADEVL1.Text), 2)
+        Dim CommandLine As String = cmd_Set_Tx_auto_low_deviation + formattedHexint(CInt(rtbADEVL1.Text), 2)
         SendCommandToRadio(CommandLine, 12, Echo, 5000)
         Dim Rcvd As Integer = hex2numDbl(Mid(Echo, 11, 2))
 
@@ -196,7 +196,7 @@ Partial Friend Class frmMain
 
         Cursor = Cursors.WaitCursor
 
-        Dim CommandLine As String = "*29" + formattedHexint(CInt(rtbADEVH1.Text), 2)
+        Dim CommandLine As String = cmd_Set_Tx_auto_high_deviation + formattedHexint(CInt(rtbADEVH1.Text), 2)
         SendCommandToRadio(CommandLine, 12, Echo, 5000)
         Dim Rcvd As Integer = hex2numDbl(Mid(Echo, 11, 2))
 
@@ -222,7 +222,7 @@ Partial Friend Class frmMain
         Cursor = Cursors.WaitCursor
 
         ' The Morse trim is sent as a plain byte with no offset.
-        Dim CommandLine As String = "*18" + formattedHexint(CInt(rtbMorseCodeTrim.Text), 2)
+        Dim CommandLine As String = cmd_Set_CWid_trim + formattedHexint(CInt(rtbMorseCodeTrim.Text), 2)
 
         SendCommandToRadio(CommandLine, 12, Echo, 5000)
         Cursor = Cursors.Default
@@ -292,7 +292,7 @@ Partial Friend Class frmMain
         Sleep(500)                     ' Let the radio settle before notching it up
         ' The level is sent as its magnitude in tenths, padded to four characters. For example,
         ' -95 becomes 950.
-        CommandLine = "*44" + formattedString(Math.Abs(XReceived * 10), 4) & vbCr
+        CommandLine = cmd_CD_Hi_Cal_Pnt + formattedString(Math.Abs(XReceived * 10), 4) & vbCr
         Sent = 18
         SendCommandToRadio(CommandLine, Sent, Echo, 5000)
 
@@ -320,7 +320,7 @@ Partial Friend Class frmMain
         End If
 
         Sleep(500)                             ' Let the radio settle before notching it up
-        CommandLine = "*45" + formattedString(Math.Abs(XReceived * 10), 4) & vbCr
+        CommandLine = cmd_CD_Lo_Cal_Pnt + formattedString(Math.Abs(XReceived * 10), 4) & vbCr
         Sent = 18
         SendCommandToRadio(CommandLine, Sent, Echo, 5000)
         ' we are looking for a 4 digit hex number
@@ -364,7 +364,7 @@ Partial Friend Class frmMain
             MsgBox("This file is not for this radio!")
         Else
             If UpgradeFirmware(FileName) Then
-                SerialPort1_Write("8")
+                SerialPort1_Write(COMMAND_RESET)
                 MsgBox("Upgrade firmware complete. Reset Repeater", MsgBoxStyle.OkOnly, "Upgrade Successful!")
             Else
                 MsgBox("Upgrading firmware failed")
@@ -421,7 +421,7 @@ Partial Friend Class frmMain
         End If
 
         ' This command is sent only after the "?" check above has passed.
-        SendCommandToRadio("*77", 3, Echo, 5000)
+        SendCommandToRadio(cmd_Set_GoToBoot, 3, Echo, 5000)
 
         Cursor = Cursors.Default
         Refresh()
@@ -449,7 +449,7 @@ Partial Friend Class frmMain
         End If
 
         Cursor = Cursors.WaitCursor
-        SendCommandToRadio("*99", 3, Echo, 5000)
+        SendCommandToRadio(cmd_Set_defaults, 3, Echo, 5000)
         Cursor = Cursors.Default
         Refresh()
 
@@ -469,7 +469,7 @@ Partial Friend Class frmMain
 
         ' The header is followed by the ten characters, each as two hex digits. For example, "A"
         ' becomes 41.
-        Dim CommandLine As String = "*02" + formattedHexint(47, 4)
+        Dim CommandLine As String = cmd_Set_Write + formattedHexint(u8Serial, 4)
 
         For i = 1 To 10
             ' The "00" prefix pads small codes to two digits. A code above FF would keep only its
@@ -539,7 +539,7 @@ Partial Friend Class frmMain
                     idy = Fix(TValue - idx * 256)
 
                     ' The low byte is sent before the high byte, so -95 is sent as "*02007AA1FF".
-                    MyString = "*02" + formattedHexint(122, 4) + formattedHexint(idy, 2) + formattedHexint(idx, 2)
+                    MyString = cmd_Set_Write + formattedHexint(s16CdHiCal, 4) + formattedHexint(idy, 2) + formattedHexint(idx, 2)
                     '*02 007A XX XX
                     'Send to COM port
                     MyAltVal = Len(MyString)

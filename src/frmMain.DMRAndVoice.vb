@@ -104,7 +104,7 @@ Partial Class frmMain
 
         PingRadio()
 
-        Dim cmd As String = "*00" & vbCr
+        Dim cmd As String = cmd_Set_Reset & vbCr
         Dim words As Int16 = 0
         SendCommandToRadio(cmd, words, Echo, 5000)
 

@@ -50,7 +50,7 @@ Partial Friend Class frmMain
                 outstring = Fix(lg - (lf * 256))
 
                 ' Writes to address 118 with the low byte first, then the high byte.
-                commandstr = "*02" & formattedHexint(118, 4) & formattedHexint(outstring, 2) & formattedHexint(lf, 2)
+                commandstr = cmd_Set_Write & formattedHexint(s16CdLowCal, 4) & formattedHexint(outstring, 2) & formattedHexint(lf, 2)
 
                 myval = Len(commandstr) ' added to meet 3.3 PCP spec
 
@@ -81,7 +81,7 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
-        SendCommandToRadio("4", 3, Echo, 5000)
+        SendCommandToRadio(COMMAND_CHECK_CRC32, 3, Echo, 5000)
         ' Any reply that contains "1" anywhere counts as a pass.
         If InStr(Echo, "1") = 0 Then
             MsgBox("CRC32 of Firmware fails")
@@ -128,7 +128,7 @@ Partial Friend Class frmMain
             Me.Refresh()
             Exit Sub
         End If
-        SendCommandToRadio("9", 3, Echo, 5000) 'jump to app
+        SendCommandToRadio(COMMAND_GOTO_APP, 3, Echo, 5000) 'jump to app
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.Refresh()
 
@@ -148,7 +148,7 @@ Partial Friend Class frmMain
             Me.Refresh()
             Exit Sub
         End If
-        SendCommandToRadio("8", 3, Echo, 5000) 'reset to get into boot
+        SendCommandToRadio(COMMAND_RESET, 3, Echo, 5000) 'reset to get into boot
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.Refresh()
 
@@ -168,7 +168,7 @@ Partial Friend Class frmMain
             Me.Refresh()
             Exit Sub
         End If
-        SendCommandToRadio("5", 3, Echo, 5000) 'jump to boot
+        SendCommandToRadio(COMMAND_REBOOT_TO_BOOT, 3, Echo, 5000) 'jump to boot
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.Refresh()
 
@@ -201,7 +201,7 @@ Partial Friend Class frmMain
             sender.Select(Datanum, sender.Text.Length)
 
             'Send command to radio
-            commandstr = "*02" & formattedHexint(34, 4) & formattedHexint(myval, 2)
+            commandstr = cmd_Set_Write & formattedHexint(u8Pwrinc, 4) & formattedHexint(myval, 2)
 
             myval = Len(commandstr) ' added to meet 3.3 PCP spec
 
@@ -221,7 +221,7 @@ Partial Friend Class frmMain
         Dim myString As String = Microsoft.VisualBasic.Right("00" & rtbYear.Text, 2)
         RadioData.ReadOnlys.EEDOMYR = myString
         Dim Datanum As Integer
-        Dim commandstr As String = "*02" & formattedHexint(96, 4)
+        Dim commandstr As String = cmd_Set_Write & formattedHexint(u8aManYr, 4)
         For Datanum = 1 To 2
             ' Each character is sent as its character code in two hex digits. For example, year
             ' "2024" keeps "24", which becomes "3234".
@@ -233,7 +233,7 @@ Partial Friend Class frmMain
         ' The week goes to address 98 in a separate write after the year write to address 96.
         myString = Microsoft.VisualBasic.Right("00" & rtbWeek.Text, 2)
         RadioData.ReadOnlys.EEDOMWK = myString
-        commandstr = "*02" & formattedHexint(98, 4)
+        commandstr = cmd_Set_Write & formattedHexint(u8aManWk, 4)
         For Datanum = 1 To 2
             commandstr = commandstr & Microsoft.VisualBasic.Right("00" & Trim(Hex(Asc(Mid(myString, Datanum, 1)))), 2)
         Next
@@ -252,7 +252,7 @@ Partial Friend Class frmMain
 
     Private Sub btnSave2Aux_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave2Aux.Click
         'asks radio to save settings to aux flash
-        SendCommandToRadio("*11" & Chr(13), 3, Echo, 5000)
+        SendCommandToRadio(cmd_Set_Aux_Config & Chr(13), 3, Echo, 5000)
 
         MsgBox("Factory defaults are saved.")
 
@@ -268,7 +268,7 @@ Partial Friend Class frmMain
         ' Only OK sends the recall. Cancel or closing the box leaves the radio unchanged.
         If YesNo = MsgBoxResult.Ok Then
 
-            SendCommandToRadio("*10" & Chr(13), 12, Echo, 5000)
+            SendCommandToRadio(cmd_Get_Aux_Config & Chr(13), 12, Echo, 5000)
             ' A reply containing "NO" means the stored defaults were rejected. Any other reply is
             ' reported as a completed recall.
             If InStr(Echo, "NO") > 0 Then

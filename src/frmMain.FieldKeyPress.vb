@@ -60,7 +60,7 @@ Partial Friend Class frmMain
                         ' The bytes go out least significant first (bar, bz, Baz, Fiz). The low
                         ' limit is at 16 and the high limit at 20, four apart to match the four
                         ' bytes written.
-                        tmp = "*02" & formattedHexint(16, 4) & formattedHex(bar, 2) & formattedHex(bz, 2) & formattedHex(Baz, 2) & formattedHex(Fiz, 2)
+                        tmp = cmd_Set_Write & formattedHexint(u32FreqLoLimit, 4) & formattedHex(bar, 2) & formattedHex(bz, 2) & formattedHex(Baz, 2) & formattedHex(Fiz, 2)
                         ZeroOrNine = 12
                         SendCommandToRadio(tmp, ZeroOrNine, Echo, 5000)
                         Cursor = System.Windows.Forms.Cursors.Default
@@ -98,7 +98,7 @@ Partial Friend Class frmMain
                         bz = Fix((Pbal - (Fiz * 16777216) - (Baz * 65536)) / 256.0#)
                         bar = Fix(Pbal - (Fiz * 16777216) - (Baz * 65536) - (bz * 256))
 
-                        tmp = "*02" & formattedHexint(20, 4) & formattedHex(bar, 2) & formattedHex(bz, 2) & formattedHex(Baz, 2) & formattedHex(Fiz, 2)
+                        tmp = cmd_Set_Write & formattedHexint(u32FreqHiLimit, 4) & formattedHex(bar, 2) & formattedHex(bz, 2) & formattedHex(Baz, 2) & formattedHex(Fiz, 2)
                         ZeroOrNine = 12
                         SendCommandToRadio(tmp, ZeroOrNine, Echo, 5000)
                         Cursor = System.Windows.Forms.Cursors.Default
@@ -131,7 +131,7 @@ Partial Friend Class frmMain
                         ' value. newText must have at least three characters, because Asc of an
                         ' empty Mid result raises an error. Addresses 24 and 27 are three apart to
                         ' match.
-                        tmp = "*02" & formattedHexint(24, 4) & formattedHex(Asc(Mid(newText, 1, 1)), 2) & formattedHex(Asc(Mid(newText, 2, 1)), 2) & formattedHex(Asc(Mid(newText, 3, 1)), 2)
+                        tmp = cmd_Set_Write & formattedHexint(s8aAutoLo, 4) & formattedHex(Asc(Mid(newText, 1, 1)), 2) & formattedHex(Asc(Mid(newText, 2, 1)), 2) & formattedHex(Asc(Mid(newText, 3, 1)), 2)
                         ZeroOrNine = 12
                         SendCommandToRadio(tmp, ZeroOrNine, Echo, 5000)
                         Cursor = System.Windows.Forms.Cursors.Default
@@ -162,7 +162,7 @@ Partial Friend Class frmMain
                         sender.text = newText
                         OldValue = newText
                         ' Same layout as the low value above, at address 27.
-                        tmp = "*02" & formattedHexint(27, 4) & formattedHex(Asc(Mid(newText, 1, 1)), 2) & formattedHex(Asc(Mid(newText, 2, 1)), 2) & formattedHex(Asc(Mid(newText, 3, 1)), 2)
+                        tmp = cmd_Set_Write & formattedHexint(s8aAutoHi, 4) & formattedHex(Asc(Mid(newText, 1, 1)), 2) & formattedHex(Asc(Mid(newText, 2, 1)), 2) & formattedHex(Asc(Mid(newText, 3, 1)), 2)
                         ZeroOrNine = 12
                         SendCommandToRadio(tmp, ZeroOrNine, Echo, 5000)
                         Cursor = System.Windows.Forms.Cursors.Default

@@ -77,7 +77,7 @@ Partial Friend Class frmMain
          hsCustDev.Value = RadioData.FreqInfo.Ch0Dev
          ' The range check above must pass first, because a scroll bar Value outside
          ' Minimum..Maximum throws ArgumentOutOfRangeException.
-         SendCommandToRadio("*20" & formattedHexint(sender.Text, 2), 12, Echo, 5000)
+         SendCommandToRadio(cmd_Set_Tx_deviation & formattedHexint(sender.Text, 2), 12, Echo, 5000)
          Me.Cursor = Cursors.Default
          check_rtbDev = True
       Else : sender.text = OldValue
@@ -96,7 +96,7 @@ Partial Friend Class frmMain
       If Range.CompareMinMax(sender) = True Then
          RadioData.FreqInfo.Ch0Bal = CInt(Val(sender.Text))
          hsCustBal.Value = RadioData.FreqInfo.Ch0Bal
-         SendCommandToRadio("*19" & formattedHexint(sender.Text, 2), 12, Echo, 5000)
+         SendCommandToRadio(cmd_Set_Tx_balance & formattedHexint(sender.Text, 2), 12, Echo, 5000)
          Me.Cursor = Cursors.Default
          check_rtbMODBAL = True
       Else : sender.text = OldValue
@@ -112,7 +112,7 @@ Partial Friend Class frmMain
       If Range.CompareMinMax(sender) = True Then
          RadioData.FreqInfo.AutoBalHigh = CInt(Val(sender.Text))
          hsABALH.Value = RadioData.FreqInfo.AutoBalHigh          'only proper value allowed in textbox
-         SendCommandToRadio("*26" & formattedHexint(sender.Text, 2), 12, Echo, 5000)
+         SendCommandToRadio(cmd_Set_Tx_auto_high_balance & formattedHexint(sender.Text, 2), 12, Echo, 5000)
          ' Takes two characters from position 11 of Echo as it stands after the send and shows
          ' them as the new modulation balance.
          ADJUST_BACK = hex2numDbl(Mid(Echo, 11, 2))
@@ -137,7 +137,7 @@ Partial Friend Class frmMain
       If Range.CompareMinMax(sender) = True Then
          RadioData.FreqInfo.AutoBalLow = CInt(Val(sender.Text))
          hsABALL1.Value = RadioData.FreqInfo.AutoBalLow          'only proper value allowed in textbox
-         SendCommandToRadio("*24" & formattedHexint(sender.Text, 2), 12, Echo, 5000)
+         SendCommandToRadio(cmd_Set_Tx_auto_low_balance & formattedHexint(sender.Text, 2), 12, Echo, 5000)
          ' Same step as for the high auto balance: the balance box takes the value read back from
          ' Echo after the *24 send.
          ADJUST_BACK = hex2numDbl(Mid(Echo, 11, 2))

@@ -117,7 +117,7 @@ Partial Friend Class frmMain
             Dim attempts As Integer = 0
             ' The closing command has to be sent while the port is still open, so it comes before
             ' Close.
-            SendChar("*00" & vbCrLf, attempts, 100, Echo)
+            SendChar(cmd_Set_Reset & vbCrLf, attempts, 100, Echo)
             Try
                 ' Any error from Close is ignored so the form still closes.
                 SerialPort1.Close()
@@ -151,7 +151,7 @@ Partial Friend Class frmMain
             End If
             ' The key command goes out after the trim group boxes are set, and before any power
             ' value below.
-            Tempcommand = "*13"
+            Tempcommand = cmd_Set_TX_mode
             Tempdata = 8
             SendCommandToRadio(Tempcommand, Tempdata, Echo, 5000)
             If tcMain.SelectedTab.Name = "tpAutoAlignment" Then
@@ -159,11 +159,11 @@ Partial Friend Class frmMain
                     If rbHighPower.Checked Then
                         ' The high-power value from rtbPwrTblPot is sent only after the key
                         ' command, and only when that option is selected.
-                        Tempcommand = "*46" & formattedHexint(rtbPwrTblPot.Text, 2)
+                        Tempcommand = cmd_Set_Pwr_Pot & formattedHexint(rtbPwrTblPot.Text, 2)
                         Tempdata = 12
                         SendCommandToRadio(Tempcommand, Tempdata, Echo, 5000)
                     ElseIf rbLowPower.Checked Then
-                        Tempcommand = "*47" & formattedHexint(rtbLowPwrTblPot.Text, 2)
+                        Tempcommand = cmd_Set_Low_Pwr_Pot & formattedHexint(rtbLowPwrTblPot.Text, 2)
                         Tempdata = 12
                         SendCommandToRadio(Tempcommand, Tempdata, Echo, 5000)
                     End If
@@ -192,7 +192,7 @@ Partial Friend Class frmMain
                     btnSettingCWIDAmplitude1.PerformClick()
                 End If
             End If
-            Tempcommand = "*14"
+            Tempcommand = cmd_Set_Rx_mode
             Tempdata = 8
             SendCommandToRadio(Tempcommand, Tempdata, Echo, 5000)
         End If

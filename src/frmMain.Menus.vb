@@ -220,7 +220,7 @@ Partial Friend Class frmMain
         Dim res As String
         Dim FirmType As String
 
-        res = "7"
+        res = COMMAND_VERSION
         Call SendCommandToRadio(res, 7, Echo, 5000)
         FirmType = Mid(Echo, 2, 2)
         rcv = hex2numDbl(FirmType)
@@ -433,7 +433,7 @@ L1:
 
         'Added ALC window toggle command after radio programmed
         'REM turn ALC window toggle back off
-        res = "*04"
+        res = cmd_Set_CopyRamImage
         Call SendCommandToRadio(res, 3, Echo, 5000)
 
 

@@ -387,7 +387,7 @@ Partial Friend Class frmMain
         End If
 
         'Get the Function Switch Mode, then do block.
-        TempS = "*09"
+        TempS = cmd_Get_Active_Protocol
 
         SendCommandToRadio(TempS, 10, Echo, 5000)
         ' Characters 7 and 8 of the "*09" reply are a hex mode number, e.g. "0B" gives 11 and
@@ -516,7 +516,7 @@ Partial Friend Class frmMain
             ' The two commands are sent in this order, with a pause after each.
             SendCommandToRadio(TempS, 12, Echo, 5000)
             Sleep(300)
-            TempS = "*980B"
+            TempS = cmd_Set_protocol_mode & prot_11_DMR
             SendCommandToRadio(TempS, 12, Echo, 5000)
             Sleep(100)
 

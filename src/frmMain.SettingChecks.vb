@@ -38,7 +38,7 @@ Partial Friend Class frmMain
                 hsTXFreq1.Value = Val(sender.Text)
                 ' The trim is offset by 128 so a signed value goes out non-negative. For example,
                 ' a trim of -5 is sent as 123.
-                tempStr = "*16" + formattedHexint(Val(sender.Text) + 128, 2)
+                tempStr = cmd_Set_Tx_trim + formattedHexint(Val(sender.Text) + 128, 2)
             Else
                 If rbczero1.Checked Then
                     RadioData.FreqInfo.RxTrim = Val(sender.Text)
@@ -51,7 +51,7 @@ Partial Friend Class frmMain
                     lblSUM_RxCplus.Text = sender.Text()
                 End If
                 hsRXFreq1.Value = Val(sender.Text)
-                tempStr = "*15" + formattedHexint(Val(sender.Text) + 128, 2)
+                tempStr = cmd_Set_Rx_trim + formattedHexint(Val(sender.Text) + 128, 2)
             End If
             ' The command is reached only after the value has passed the range check, so rejected
             ' entries never go to the radio.

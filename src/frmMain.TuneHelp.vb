@@ -348,7 +348,7 @@ Partial Friend Class frmMain
 
         ' *9806 goes out on every run, whether the sender was checked or unchecked, and always
         ' before the *170x command.
-        SendCommandToRadio("*9806", 12, Echo, 5000)
+        SendCommandToRadio(cmd_Set_protocol_mode & prot_6_flat_line, 12, Echo, 5000)
         ' This pause keeps consecutive commands from being sent back to back.
         Sleep(100)
 
@@ -388,7 +388,7 @@ Partial Friend Class frmMain
             ' "-5" therefore passes 123 with width 2, and trims from -128 to 127 land on 0 to 255.
             ' Empty or non-numeric text throws InvalidCastException. This command is sent only
             ' while tpAutoAlignment is the selected tab.
-            SendCommandToRadio("*15" & formattedHexint(rtbRXFreqTrim.Text + 128, 2), 12, Echo, 5000)
+            SendCommandToRadio(cmd_Set_Rx_trim & formattedHexint(rtbRXFreqTrim.Text + 128, 2), 12, Echo, 5000)
         End If
         ' Like the other sleeps here, this blocks the UI thread, and the wait cursor stays up
         ' until it ends.
@@ -432,7 +432,7 @@ Partial Friend Class frmMain
         ' rbFactoryFreq_CheckedChanged.
         SendCommandToRadio("*1700", 12, Echo, 5000)
         Sleep(100)
-        SendCommandToRadio("*9806", 12, Echo, 5000)
+        SendCommandToRadio(cmd_Set_protocol_mode & prot_6_flat_line, 12, Echo, 5000)
         Sleep(100)
 
         rbTXCarrierMode.Checked = True
@@ -441,7 +441,7 @@ Partial Friend Class frmMain
         ' This is sent on every run regardless of the selected tab, unlike in the trim handler.
         ' The same Text + 128 conversion applies, with the same InvalidCastException on empty or
         ' non-numeric text.
-        SendCommandToRadio("*15" & formattedHexint(rtbRXFreqTrim.Text + 128, 2), 12, Echo, 5000)
+        SendCommandToRadio(cmd_Set_Rx_trim & formattedHexint(rtbRXFreqTrim.Text + 128, 2), 12, Echo, 5000)
         Thread.Sleep(300)
         Me.Cursor = Cursors.Default
 

@@ -604,7 +604,7 @@ BadUsage:
         rtbSubBand.Text = ""
         ' Choosing a fixed letter clears and locks the free-entry box; rbSBOther unlocks it.
         rtbSubBand.Enabled = False
-        Dim send As String = "*02" & formattedHexint(46, 4) & HexValue & CR
+        Dim send As String = cmd_Set_Write & formattedHexint(s8SubBand, 4) & HexValue & CR
         SendCommandToRadio(send, CByte(0), Echo, 5000)
 
     End Sub
@@ -646,7 +646,7 @@ BadUsage:
                 If Not e.Handled Then
                     EEModelNum(1) = e.KeyChar
                     HexValue = (Hex(Asc(EEModelNum(1))))
-                    Dim send As String = "*02" & formattedHexint(46, 4) & HexValue & CR
+                    Dim send As String = cmd_Set_Write & formattedHexint(s8SubBand, 4) & HexValue & CR
                     SendCommandToRadio(send, CByte(0), Echo, 5000)
                     OldValue = sender.text
 
