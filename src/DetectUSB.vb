@@ -44,8 +44,8 @@ Public Class DetectUSB
         Searching4Com = True
 
         collectionResult = searcher.Get()
-        For Each JTAGdev As ManagementObject In collectionResult
-            A = JTAGdev.Properties("Dependent").Value.ToString
+        For Each USBdev As ManagementObject In collectionResult
+            A = USBdev.Properties("Dependent").Value.ToString
             B = """"
             A = Replace(A, B, "")
             ' After removing quotes, K(1) is the device ID with its backslashes still doubled, as
@@ -53,17 +53,17 @@ Public Class DetectUSB
             K = Split(A, "=")
             Dim searcher2 As ManagementObjectSearcher
             Dim collectionResult2 As ManagementObjectCollection
-            Dim JTAGdev2 As ManagementObject
+            Dim USBdev2 As ManagementObject
             A = K(1)
             If InStr(A, "VID_0425&PID_041C") = 0 Then
                 Continue For
             End If
             searcher2 = New ManagementObjectSearcher("Select * From Win32_PnPEntity Where DeviceID = '" & A & "'")
             collectionResult2 = searcher2.Get
-            For Each JTAGdev2 In collectionResult2
-                B = JTAGdev2.Item("Name").ToString
+            For Each USBdev2 In collectionResult2
+                B = USBdev2.Item("Name").ToString
                 If InStr(B, "COM") <> 0 Then
-                    If InStr(JTAGdev2.Item("DeviceID").ToString, "USB\VID_0425&PID_041C\") <> 0 Then
+                    If InStr(USBdev2.Item("DeviceID").ToString, "USB\VID_0425&PID_041C\") <> 0 Then
                         result = True
                         ' For a name like "USB Serial Device (COM7)", l points just past "COM" and
                         ' the digits up to ")" give 7.

@@ -10,11 +10,11 @@ Partial Friend Class frmMain
     Private Sub rtbRxCDoff_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles rtbRxCDoff.KeyPress
 
         Dim Datanum As Integer = 0
-        Dim lf As Integer
+        Dim HighByte As Integer
         Dim lg As Double
         Dim commandstr As String
         Dim myval As Integer
-        Dim outstring = 0
+        Dim LowByte = 0
 
         If e.KeyChar = vbCr Then
             ' Val reads only the leading numeric part, so text such as "abc" becomes 0. That value
@@ -45,12 +45,12 @@ Partial Friend Class frmMain
                 lg = myval
                 lg = 65536 + lg
                 ' Convert to a 16-bit two's complement value and split it into bytes. For example,
-                ' -100 gives 65436, so the high byte lf is 255 and the low byte is 156.
-                lf = Fix(lg / 256)
-                outstring = Fix(lg - (lf * 256))
+                ' -100 gives 65436, so HighByte is 255 and LowByte is 156.
+                HighByte = Fix(lg / 256)
+                LowByte = Fix(lg - (HighByte * 256))
 
                 ' Writes to address 118 with the low byte first, then the high byte.
-                commandstr = cmd_Set_Write & formattedHexint(s16CdLowCal, 4) & formattedHexint(outstring, 2) & formattedHexint(lf, 2)
+                commandstr = cmd_Set_Write & formattedHexint(s16CdLowCal, 4) & formattedHexint(LowByte, 2) & formattedHexint(HighByte, 2)
 
                 myval = Len(commandstr) ' added to meet 3.3 PCP spec
 

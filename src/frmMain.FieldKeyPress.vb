@@ -12,10 +12,10 @@ Partial Friend Class frmMain
     ''' keys are filtered per field.
     ''' </summary>
     Private Sub rtb_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles rtbCustID.KeyPress, rtbGenUnitID.KeyPress, rtbDMR_DestID.KeyPress, rtbTxFreq.KeyPress, rtbRxFreq.KeyPress, rtbAFreqLow.KeyPress, rtbAFreqHigh.KeyPress, rtbSerNumb.KeyPress, rtbMorseCodeID.KeyPress, rtbIDTXInterval.KeyPress, rtbTXTimeOutTimer.KeyPress, rtbCallHangTime.KeyPress, rtbRepeaterHangTime.KeyPress, rtbRXFreqTrim.KeyPress, rtbTXFreqTrim.KeyPress, rtbFREQLOWLIM.KeyPress, rtbFREQHILIM.KeyPress, rtbIF_trim.KeyPress, rtbDev.KeyPress, rtbADEVH1.KeyPress, rtbADEVL1.KeyPress, rtbABALL1.KeyPress, rtbMorseCodeTrim.KeyPress, rtbMODBAL.KeyPress, rtbABALH.KeyPress, rtbSQoff.KeyPress, rtbSQon.KeyPress, rtbLowPwrTblPot.KeyPress, rtbPwrTblPot.KeyPress
-        Dim bar As Integer, Baz As Integer, bz As Integer, Fiz As Integer
-        Dim Pbal As Double
+        Dim Byte0 As Integer, Byte1 As Integer, Byte2 As Integer, Byte3 As Integer
+        Dim FreqLimit As Double
         Dim newText As String
-        Dim ZeroOrNine As Short
+        Dim KeyAscii As Short
         Dim tmp As String
 
         ' sender is late-bound, so a control renamed in the designer no longer matches its case
@@ -48,21 +48,21 @@ Partial Friend Class frmMain
                         OldValue = newText
                         ' Re-parsing the formatted text means the bytes sent encode exactly what
                         ' the field now shows.
-                        Pbal = Val(sender.Text)
+                        FreqLimit = Val(sender.Text)
 
-                        ' Splits the value into four bytes, most significant in Fiz and least in
-                        ' bar. For example, 145000000 gives Fiz=8, Baz=164, bz=134, bar=64.
-                        Fiz = Fix(Pbal / 16777216.0#)
-                        Baz = Fix((Pbal - (Fiz * 16777216)) / 65536.0#)
-                        bz = Fix((Pbal - (Fiz * 16777216) - (Baz * 65536)) / 256.0#)
-                        bar = Fix(Pbal - (Fiz * 16777216) - (Baz * 65536) - (bz * 256))
+                        ' Splits the value into four bytes, most significant in Byte3 and least
+                        ' in Byte0. For example, 145000000 gives Byte3=8, Byte2=164, Byte1=134,
+                        ' Byte0=64.
+                        Byte3 = Fix(FreqLimit / 16777216.0#)
+                        Byte2 = Fix((FreqLimit - (Byte3 * 16777216)) / 65536.0#)
+                        Byte1 = Fix((FreqLimit - (Byte3 * 16777216) - (Byte2 * 65536)) / 256.0#)
+                        Byte0 = Fix(FreqLimit - (Byte3 * 16777216) - (Byte2 * 65536) - (Byte1 * 256))
 
-                        ' The bytes go out least significant first (bar, bz, Baz, Fiz). The low
-                        ' limit is at 16 and the high limit at 20, four apart to match the four
-                        ' bytes written.
-                        tmp = cmd_Set_Write & formattedHexint(u32FreqLoLimit, 4) & formattedHex(bar, 2) & formattedHex(bz, 2) & formattedHex(Baz, 2) & formattedHex(Fiz, 2)
-                        ZeroOrNine = 12
-                        SendCommandToRadio(tmp, ZeroOrNine, Echo, 5000)
+                        ' The bytes go out least significant first (Byte0, Byte1, Byte2, Byte3).
+                        ' The low limit is at 16 and the high limit at 20, four apart to match the
+                        ' four bytes written.
+                        tmp = cmd_Set_Write & formattedHexint(u32FreqLoLimit, 4) & formattedHex(Byte0, 2) & formattedHex(Byte1, 2) & formattedHex(Byte2, 2) & formattedHex(Byte3, 2)
+                        SendCommandToRadio(tmp, 12, Echo, 5000)
                         Cursor = System.Windows.Forms.Cursors.Default
                     ' The minus sign is let through here, while Case Else rejects every other
                     ' non-digit.
@@ -91,16 +91,15 @@ Partial Friend Class frmMain
                         newText = formattedString2(Val(sender.text), 9)
                         sender.text = newText
                         OldValue = newText
-                        Pbal = Val(sender.Text)
+                        FreqLimit = Val(sender.Text)
 
-                        Fiz = Fix(Pbal / 16777216.0#)
-                        Baz = Fix((Pbal - (Fiz * 16777216)) / 65536.0#)
-                        bz = Fix((Pbal - (Fiz * 16777216) - (Baz * 65536)) / 256.0#)
-                        bar = Fix(Pbal - (Fiz * 16777216) - (Baz * 65536) - (bz * 256))
+                        Byte3 = Fix(FreqLimit / 16777216.0#)
+                        Byte2 = Fix((FreqLimit - (Byte3 * 16777216)) / 65536.0#)
+                        Byte1 = Fix((FreqLimit - (Byte3 * 16777216) - (Byte2 * 65536)) / 256.0#)
+                        Byte0 = Fix(FreqLimit - (Byte3 * 16777216) - (Byte2 * 65536) - (Byte1 * 256))
 
-                        tmp = cmd_Set_Write & formattedHexint(u32FreqHiLimit, 4) & formattedHex(bar, 2) & formattedHex(bz, 2) & formattedHex(Baz, 2) & formattedHex(Fiz, 2)
-                        ZeroOrNine = 12
-                        SendCommandToRadio(tmp, ZeroOrNine, Echo, 5000)
+                        tmp = cmd_Set_Write & formattedHexint(u32FreqHiLimit, 4) & formattedHex(Byte0, 2) & formattedHex(Byte1, 2) & formattedHex(Byte2, 2) & formattedHex(Byte3, 2)
+                        SendCommandToRadio(tmp, 12, Echo, 5000)
                         Cursor = System.Windows.Forms.Cursors.Default
                     Case "-"
                     Case Else
@@ -132,8 +131,7 @@ Partial Friend Class frmMain
                         ' empty Mid result raises an error. Addresses 24 and 27 are three apart to
                         ' match.
                         tmp = cmd_Set_Write & formattedHexint(s8aAutoLo, 4) & formattedHex(Asc(Mid(newText, 1, 1)), 2) & formattedHex(Asc(Mid(newText, 2, 1)), 2) & formattedHex(Asc(Mid(newText, 3, 1)), 2)
-                        ZeroOrNine = 12
-                        SendCommandToRadio(tmp, ZeroOrNine, Echo, 5000)
+                        SendCommandToRadio(tmp, 12, Echo, 5000)
                         Cursor = System.Windows.Forms.Cursors.Default
                         OldValue = sender.text
                     Case "-"
@@ -163,8 +161,7 @@ Partial Friend Class frmMain
                         OldValue = newText
                         ' Same layout as the low value above, at address 27.
                         tmp = cmd_Set_Write & formattedHexint(s8aAutoHi, 4) & formattedHex(Asc(Mid(newText, 1, 1)), 2) & formattedHex(Asc(Mid(newText, 2, 1)), 2) & formattedHex(Asc(Mid(newText, 3, 1)), 2)
-                        ZeroOrNine = 12
-                        SendCommandToRadio(tmp, ZeroOrNine, Echo, 5000)
+                        SendCommandToRadio(tmp, 12, Echo, 5000)
                         Cursor = System.Windows.Forms.Cursors.Default
                         OldValue = sender.text
 
@@ -312,13 +309,13 @@ Partial Friend Class frmMain
 
                 ' The key code is captured before EnterFreq runs and written back afterwards, so
                 ' any change EnterFreq makes to e.KeyChar is overwritten.
-                ZeroOrNine = Asc(e.KeyChar)
+                KeyAscii = Asc(e.KeyChar)
                 EnterFreq(e, -1, sender)
                 ' Only Enter (or a key already Chr(0)) ends up as Chr(0) and is marked handled.
-                If ZeroOrNine = 13 Then ZeroOrNine = 0
-                e.KeyChar = Chr(ZeroOrNine)
+                If KeyAscii = 13 Then KeyAscii = 0
+                e.KeyChar = Chr(KeyAscii)
 
-                If ZeroOrNine = 0 Then e.Handled = True
+                If KeyAscii = 0 Then e.Handled = True
 
             Case "rtbDMR_DestID"
                 Select Case e.KeyChar
