@@ -377,7 +377,6 @@ RetryPort:
     Public Function InBuftoRadioData(ByRef crd As t_Radio, ByRef inbuf() As Byte) As Boolean
         Dim INSADDR(8) As Byte
         Dim mval, loval, j As Integer
-        Dim SingleConv As Single
         Dim i As Integer
         Dim RetFlag As Boolean
         Dim StrVal As String
@@ -400,8 +399,7 @@ RetryPort:
 
         Try
 
-            SingleConv = CSng(inbuf(2))
-            crd.FeaturesAndOptions.TX_Timout = CShort(SingleConv)
+            crd.FeaturesAndOptions.TX_Timout = inbuf(2)
             crd.FeaturesAndOptions.ID_TX_Interval = inbuf(4)
 
         Catch ex As Exception
@@ -450,12 +448,8 @@ RetryPort:
             crd.FreqInfo.AutoBalLow = inbuf(30)
             crd.FreqInfo.AutoBalHigh = inbuf(32)
 
-            i = inbuf(34)
-
-            crd.FeaturesAndOptions.TX_Power_Increment = i
-            i = inbuf(35)
-
-            crd.FeaturesAndOptions.Low_TX_Power = i
+            crd.FeaturesAndOptions.TX_Power_Increment = inbuf(34)
+            crd.FeaturesAndOptions.Low_TX_Power = inbuf(35)
             crd.FreqInfo.AutoDevLow = inbuf(38)
             crd.FreqInfo.AutoDevHigh = inbuf(40)
 
@@ -683,17 +677,14 @@ RetryPort:
             outBuf(0) = &H0
             ' Every other bit of byte 0 is written as 0, whatever was read.
             If Not crd.FeaturesAndOptions.LowVoltMsg Then outBuf(0) = outBuf(0) Or &H2
-            i = CInt(crd.FeaturesAndOptions.TX_Power_Increment)
-            outBuf(34) = CByte(i)
-
-            SVal = CShort(crd.FeaturesAndOptions.Low_TX_Power)
-            outBuf(35) = CByte(SVal)
+            outBuf(34) = CByte(crd.FeaturesAndOptions.TX_Power_Increment)
+            outBuf(35) = CByte(crd.FeaturesAndOptions.Low_TX_Power)
 
             outBuf(132) = CByte(crd.FeaturesAndOptions.IFTrim)
 
             ' Only the low two bytes are written, so a hang time above 65535 keeps its remainder:
             ' 70,000 is stored as 4,464.
-            NumToConvert = CType(RadioData.DMRPrefs.CallHangTime, Double)
+            NumToConvert = RadioData.DMRPrefs.CallHangTime
             Long1 = Fix(NumToConvert / 16777216)
             Long2 = Fix((NumToConvert - (Long1 * 16777216)) / 65536)
             Long3 = Fix((NumToConvert - (Long1 * 16777216) - (Long2 * 65536)) / 256)
@@ -701,7 +692,7 @@ RetryPort:
             outBuf(169) = CByte(Long3)
             outBuf(168) = CByte(Long4)
 
-            NumToConvert = CType(RadioData.DMRPrefs.RepeaterHangTime, Double)
+            NumToConvert = RadioData.DMRPrefs.RepeaterHangTime
             Long1 = Fix(NumToConvert / 16777216)
             Long2 = Fix((NumToConvert - (Long1 * 16777216)) / 65536)
             Long3 = Fix((NumToConvert - (Long1 * 16777216) - (Long2 * 65536)) / 256)
@@ -915,7 +906,7 @@ RetryPort:
             outBuf(2) = CByte(i)
 
             'Load parking TG parameters into out buffer
-            NumToConvert = CType(RadioData.DMRPrefs.SUID, UInt32)
+            NumToConvert = RadioData.DMRPrefs.SUID
             Long1 = Fix(NumToConvert / 16777216)
             Long2 = Fix((NumToConvert - (Long1 * 16777216)) / 65536)
             Long3 = Fix((NumToConvert - (Long1 * 16777216) - (Long2 * 65536)) / 256)
@@ -927,7 +918,7 @@ RetryPort:
 
             outBuf(174) = crd.DMRPrefs.CallType
 
-            NumToConvert = CType(RadioData.DMRPrefs.DestID, UInt32)
+            NumToConvert = RadioData.DMRPrefs.DestID
             Long1 = Fix(NumToConvert / 16777216)
             Long2 = Fix((NumToConvert - (Long1 * 16777216)) / 65536)
             Long3 = Fix((NumToConvert - (Long1 * 16777216) - (Long2 * 65536)) / 256)

@@ -413,8 +413,7 @@ L1:
         ' ProgramRadio.
         If ListenForModelND(rcv_radiotype, rcv_model, rcv_version, rcv_memmapid) = False Then
             Beep()
-            MsgBox("Repeater is not detected!", CType(MsgBoxStyle.OkOnly + _
-                                                      MsgBoxStyle.Critical, MsgBoxStyle), "No Repeater!")
+            MsgBox("Repeater is not detected!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "No Repeater!")
             BringToFront()
             ResetStatusBar()
             Cursor = Cursors.Default
