@@ -1,6 +1,6 @@
 ' Stand-in for the PRINERIO-465DMR repeater, the USB device that QUARORIO programs. This machine
-' lacks it, so this console program plays its part on a pseudo-terminal, following
-' shared/PROTOCOL.md (read off the program's own code):
+' lacks it, so this console program plays its part on a pseudo-terminal, following the serial
+' protocol as the program's own code uses it:
 ' - It links COM<n> in the program's working folder to its pseudo-terminal and adds its line to the
 '   WMI stand-in's PnP device table ($QUARORIO_PNP_TABLE); on exit ("quit" on stdin, or Ctrl-C) it
 '   removes both.

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Job 1: the main window finds the repeater's USB port; job 13: Help opens the manual.</summary>
+''' <summary>Start: the main window finds the repeater's USB port; Help opens the manual.</summary>
 <Collection("UI")>
 Public Class StartTests
 
