@@ -23,7 +23,7 @@ Module Flashing_Firmware
     Private StatusBarUpdates As Boolean
 
     Public Sub Process_srec(ByVal File_name As String)
-        Dim lrecord, lbyte, lchkSum, lbounds, tempAddressL, lrecordnumber As Integer
+        Dim lrecord, lbyte, lchkSum, lbounds, recordByte, lrecordnumber As Integer
         Dim strLine, datapair As String
         Dim sr As System.IO.StreamReader
         Dim i As Integer
@@ -51,7 +51,7 @@ Module Flashing_Firmware
                 datapair = Mid(strLine, 3, 2)
                 ' The S2 count covers a 3-byte address and the checksum, so data bytes = count -
                 ' 4. Example: count &H14 gives 16 data bytes.
-                lbounds = hex2numDbl(datapair) - 4  'remove two address bytes and checksum
+                lbounds = hex2numDbl(datapair) - 4  'remove three address bytes and checksum
                 datapair = UCase(Mid(strLine, 5, 6))
                 PflashAddress = hex2numDbl(datapair)
                 lrecord = PflashAddress
@@ -63,8 +63,8 @@ Module Flashing_Firmware
                 lbyte = 0
                 For i = 0 To (lbounds - 1)
                     datapair = Mid(strLine, 11 + lbyte, 2)
-                    tempAddressL = hex2numDbl(datapair)
-                    lchkSum = lchkSum + tempAddressL
+                    recordByte = hex2numDbl(datapair)
+                    lchkSum = lchkSum + recordByte
                     ' An address outside the image aborts the whole load, so nothing is flashed.
                     If PflashAddress < 0 Or PflashAddress > UBound(Srec_image) Then
                         MsgBox("Address out of range at line =" & Str(lrecordnumber) & ". Address =0x" & Hex(PflashAddress))
@@ -78,8 +78,8 @@ Module Flashing_Firmware
                     lbyte = lbyte + 2
                 Next
                 datapair = Mid(strLine, 11 + lbyte, 2)
-                tempAddressL = hex2numDbl(datapair)
-                lchkSum = (lchkSum + tempAddressL + 1) And &HFF
+                recordByte = hex2numDbl(datapair)
+                lchkSum = (lchkSum + recordByte + 1) And &HFF
                 If lchkSum <> 0 Then
                     MsgBox("Failed Checksum at line =" & Str(lrecordnumber) & ". Address =0x" & Hex(lrecord))
                     GoTo ErrHandler
@@ -87,7 +87,7 @@ Module Flashing_Firmware
             ElseIf Mid(strLine, 1, 2) = "S3" Then
                 datapair = Mid(strLine, 3, 2)
                 ' S3 has a 4-byte address, so data bytes = count - 5.
-                lbounds = hex2numDbl(datapair) - 5 'remove two address bytes and checksum
+                lbounds = hex2numDbl(datapair) - 5 'remove four address bytes and checksum
                 datapair = UCase(Mid(strLine, 5, 8))
                 PflashAddress = hex2numDbl(datapair)
                 ' These records are dropped before the checksum test, so a bad checksum there is
@@ -100,8 +100,8 @@ Module Flashing_Firmware
                 lbyte = 0
                 For i = 0 To (lbounds - 1)
                     datapair = Mid(strLine, 13 + lbyte, 2)
-                    tempAddressL = hex2numDbl(datapair)
-                    lchkSum = lchkSum + tempAddressL
+                    recordByte = hex2numDbl(datapair)
+                    lchkSum = lchkSum + recordByte
                     If PflashAddress < 0 Or PflashAddress > UBound(Srec_image) Then
                         MsgBox("Address out of range at line =" & Str(lrecordnumber) & ". Address =0x" & Hex(PflashAddress))
                         GoTo ErrHandler
@@ -112,9 +112,9 @@ Module Flashing_Firmware
                     lbyte = lbyte + 2
                 Next
                 datapair = Mid(strLine, 13 + lbyte, 2)
-                tempAddressL = hex2numDbl(datapair)
+                recordByte = hex2numDbl(datapair)
 
-                lchkSum = (lchkSum + tempAddressL + 1) And &HFF
+                lchkSum = (lchkSum + recordByte + 1) And &HFF
                 If lchkSum <> 0 Then
                     MsgBox("Failed Checksum at line =" & Str(lrecordnumber) & ". Address =0x" & Hex(lrecord))
                     GoTo ErrHandler
