@@ -5,19 +5,18 @@ Public Class DetectUSB
 
     ''' <summary>
     ''' Polls until a matching port is found; the loop has no other exit. Once elapsedTime passes 4,
-    ''' the warning flag is set once and Timer1 is stopped.
+    ''' the warning flag is set once. It runs on its own thread, so it touches no form: frmMain here
+    ''' would be that thread's own default instance, a second main form.
     ''' </summary>
     Sub FindPorts()
         USBComPort = 0
         elapsedTime = 0
-        frmMain.Timer1.Enabled = True
         Do While USBComPort = 0
             FindPorts2()
             If USBComPort > 0 Then Exit Do
             ' Keeps the form responsive while polling.
             Application.DoEvents()
             If elapsedTime > 4 And Not USBnotFoundwarn Then
-                frmMain.Timer1.Enabled = False
                 elapsedTime = 0
                 USBnotFoundwarn = True     'water mark to warn user that USB cord may not be attached
             End If
